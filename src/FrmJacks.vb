@@ -31,6 +31,7 @@ Public Class FrmJacks
         RBSpades.Checked = False
         RBNoSuit.Checked = False
         Me.Hide()
+        Table.Done = True
     End Sub
     Private Sub CmdJoker_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdJoker.Click
         JokerValue = 0
@@ -139,6 +140,7 @@ Public Class FrmJacks
         RBSpades.Checked = False
         RBNoSuit.Checked = False
         Me.Hide()
+        Table.Done = True
     End Sub
     Private Sub FrmJacks_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Cancelling every close keeps this form instance alive for reuse, so the buttons' Hide

@@ -2,12 +2,6 @@ Partial Public Class Table
     Inherits System.Windows.Forms.Form
 
 #Region "Variables"
-    ''' <summary>
-    ''' Indices of the chosen cards, filled by the validity checks and reset to 0 once a meld is
-    ''' laid.
-    ''' </summary>
-    Dim FirstPcard, SecondPcard, ThirdPcard, FourthPcard As Integer
-
 #End Region
 
 #Region "Playing Stats"
@@ -171,7 +165,7 @@ Partial Public Class Table
             ' Tag holds the label's index as a boxed Byte.
             LblMeld.Tag = counter2
             LblMeld.Parent = Me
-            AddHandler LblMeld.Click, AddressOf LblMeld_Click
+            AddHandler LblMeld.Click, AddressOf label_click
             MeldLbl(counter2) = LblMeld
             MeldLbl(counter2).Cursor = Cursors.Hand
             MeldLbl(counter2).Visible = False
@@ -201,7 +195,7 @@ Partial Public Class Table
             ' Tag holds the card's index as a boxed Int16.
             Card.Tag = counter2
             Card.Parent = Me
-            AddHandler Card.Click, AddressOf Cd_Click
+            AddHandler Card.Click, AddressOf card_click
 
             Cds(counter2) = Card
             Cds(counter2).Visible = False

@@ -1,10 +1,6 @@
 Partial Public Class Table
     Inherits System.Windows.Forms.Form
 
-    Dim SCard(,) As Integer
-    Dim TCard(,) As Integer
-    Dim LCard(,) As Integer
-
     ''' <summary>
     ''' Looks for a second run of at least four cards in one suit. CardsBots must already hold this
     ''' player's hand, since only the sort is done here.

@@ -60,7 +60,7 @@ Partial Public Class Table
     ''' </summary>
     Private ContractMade(3) As Boolean
     Private DiscardTaken As Integer
-    Private Done As Boolean
+    Friend Done As Boolean
     Private DCLeft As Integer
     ''' <summary>
     ''' An upper bound of 107 gives 108 entries.
