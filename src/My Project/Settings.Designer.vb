@@ -17,6 +17,15 @@ Namespace My
             End Get
         End Property
 
+        'Mono writes a setting that was not changed in this run as a blank value, so every
+        'setting is set again before the save.
+        Public Overrides Sub Save()
+            For Each Setting As Global.System.Configuration.SettingsProperty In Me.Properties
+                Me(Setting.Name) = Me(Setting.Name)
+            Next
+            MyBase.Save()
+        End Sub
+
         <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Configuration.DefaultSettingValueAttribute("Player")> _
         Public Property Sname() As String
