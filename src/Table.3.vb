@@ -112,6 +112,7 @@ Partial Public Class Table
             If Cards(i).Position = 0 Then
                 If Cards(i).Value = Melds(WhichMeld).Value Then
                     AddOneToMeld(0, WhichMeld, i)
+                    AnyWinner(0)
                     Exit Sub
                 End If
             End If

@@ -13,14 +13,16 @@ Public Module JobTests
         Run("2 New game deals round 1 and play starts", AddressOf NewGame)
         Run("2 New game mid-game asks first; No keeps the game", AddressOf NewGameDeclined)
         Run("4 Take Stock Card puts one stock card in the hand", AddressOf TakeStockCard)
+        Run("6 Jokers: a choice or Cancel ends the wait; a value alone is refused", AddressOf Jokers)
         Run("5 Sets: a wrong count is refused, three of a value meld, Take Back undoes", AddressOf MeldSet)
         Run("5 Set of unlike values is refused", AddressOf SetOfUnlikeValues)
         Run("5 Runs: four in a suit, ace low or high; mixed suits refused", AddressOf RunValidity)
-        Run("6 Jokers: a choice or Cancel ends the wait; a value alone is refused", AddressOf Jokers)
         Run("8 Sort Suits, Sort Sets and De-Select cards", AddressOf SortAndDeselect)
+        Run("5 Two sets make the contract; no lay-off in the same turn", AddressOf MeldContract)
         Run("7 and 3 Right-click discards; West, North and East play and pass the turn", AddressOf DiscardAndBots)
         Run("4 Take Discard Card takes the top discard", AddressOf TakeDiscardCard)
         Run("4 May I takes the discard and a stock card; Pass declines", AddressOf MayIAndPass)
+        Run("5 After the contract a meld label lays off; the last card laid off goes out", AddressOf LayOff)
         Run("9 End of hand: scores, totals, Next Round deals round 2", AddressOf EndOfHand)
         Run("9 After round 7 the lowest total wins a game", AddressOf EndOfGame)
         Run("10 Save and Exit keeps the totals and the round", AddressOf SaveAndExit)
@@ -205,10 +207,11 @@ Public Module JobTests
         Dim Said As New List(Of String)
         Dim Note As EventHandler = Sub(s, e) Said.Add(T().LblBots.Text)
         AddHandler T().LblBots.TextChanged, Note
-        Dim Gone = Hand().First(Function(i) i <= 104)
+        Dim Held = Hand().Count
+        Dim Gone = Hand().First(Function(i) i <= 104 AndAlso Cards(i).Value <> Melds(7).Value)
         Click(Cds(Gone), MouseButtons.Right)
         RemoveHandler T().LblBots.TextChanged, Note
-        Check(Cards(Gone).Position <> 0 AndAlso Hand().Count = 10, "card not discarded")
+        Check(Cards(Gone).Position <> 0 AndAlso Hand().Count = Held - 1, "card not discarded")
         Dim West = Said.FindIndex(Function(m) m.StartsWith("West will now take"))
         Dim Discards = Said.Where(Function(m) m.Contains("is now Discarding")).Select(Function(m) m.Split(" "c)(0)).ToList()
         Check(West >= 0 AndAlso Said.FindIndex(Function(m) m.Contains("is now Discarding")) > West, "West did not play next: " & String.Join(" | ", Said))
@@ -219,8 +222,9 @@ Public Module JobTests
     Sub TakeDiscardCard()
         Dim DCard = CType(Field("DCard"), Integer())
         Dim Top = DCard(CInt(Field("NCD")))
+        Dim Held = Hand().Count
         T().CmdDiscard.PerformClick()
-        Check(Cards(Top).Position = 0 AndAlso Hand().Count = 11, "discard not taken")
+        Check(Cards(Top).Position = 0 AndAlso Hand().Count = Held + 1, "discard not taken")
     End Sub
 
     Sub MayIAndPass()
@@ -235,18 +239,42 @@ Public Module JobTests
         Check(MayIGain = 2 AndAlso Cards(Top).Position = 0 AndAlso Hand().Count = Before.Count + 2, "May I gave " & MayIGain)
     End Sub
 
+    Sub MeldContract()
+        Dim Count = Function(v As Integer) Enumerable.Range(1, 104).Count(Function(i) Free(i) AndAlso Cards(i).Value = v)
+        Dim A = Enumerable.Range(2, 12).First(Function(v) Count(v) >= 4)
+        Dim B = Enumerable.Range(2, 12).First(Function(v) v <> A AndAlso Count(v) >= 3)
+        Dim SetA = Find(4, Function(i) Cards(i).Value = A), SetB = Find(3, Function(i) Cards(i).Value = B)
+        Arrange(SetA.Concat(SetB).ToArray())
+        For Each c In SetA.Take(3) : Click(Cds(c)) : Next
+        Click(MeldLabel(7))
+        For Each c In SetB : Click(Cds(c)) : Next
+        Click(MeldLabel(8))
+        Check(Melds(7).Made AndAlso Melds(8).Made AndAlso CType(Field("ContractMade"), Boolean())(0), "no contract")
+        Click(MeldLabel(7))
+        Check(Captions.Last() = "Cannot Lay Off this turn." AndAlso Melds(7).NumCardsMelded = 3 AndAlso Cards(SetA(3)).Position = 0, "laid off in the contract's turn")
+    End Sub
+
+    Sub LayOff()
+        Dim Held = Hand().Count, Melded = Melds(7).NumCardsMelded
+        Click(MeldLabel(7))
+        Check(Melds(7).NumCardsMelded = Melded + 1 AndAlso Hand().Count = Held - 1, "no lay-off")
+        Dim M = If(Enumerable.Range(1, 104).Any(Function(i) Free(i) AndAlso Cards(i).Value = Melds(7).Value), 7, 8)
+        Dim Last = Find(1, Function(i) Cards(i).Value = Melds(M).Value)(0)
+        Arrange(Last)
+        For Each c In Hand().Where(Function(i) i <> Last) : Cards(c).Position = 8 : Next
+        CType(Field("NCH"), Integer())(0) = 1
+        Click(MeldLabel(M))
+        Check(Hand().Count = 0 AndAlso HandWon AndAlso FrmScores.Visible, "going out did not end the hand")
+    End Sub
+
     Sub EndOfHand()
-        If Not CBool(Field("CardTaken")) Then TakeStock()
-        Dim Before = Settings.TotalScoreP
-        SetField("Replenished", 3)
-        CallTable("AnyWinner", 0)
-        Check(HandWon AndAlso FrmScores.Visible AndAlso FrmScores.NextRound.Text = "Round 2", "no score sheet")
-        Dim Penalty = Hand().Sum(Function(i) Cards(i).Points)
-        Check(FrmScores.LblPscore1.Text = CStr(Penalty) AndAlso FrmScores.LblWscore1.Text = CStr(Points(1, 1)), "round column")
-        Check(Settings.TotalScoreP = Before + Penalty AndAlso FrmScores.LblPscoreTotal.Text = CStr(Settings.TotalScoreP), "totals")
+        Check(FrmScores.NextRound.Text = "Round 2" AndAlso FrmScores.LblPscore1.Text = "0", "no score sheet")
+        Dim West = Hand(1).Sum(Function(i) Cards(i).Points)
+        Check(FrmScores.LblWscore1.Text = CStr(West) AndAlso Points(1, 1) = West, "round column")
+        Check(Settings.TotalScoreW = West AndAlso FrmScores.LblWscoreTotal.Text = CStr(West) AndAlso Settings.TotalScoreP = 0, "totals")
         FrmScores.NextRound.PerformClick()
         Check(Settings.RoundNumber = 2 AndAlso T().TSRndDetails.Text = "Contract: One Run-One Set." AndAlso MeldLabel(7).Text = "Run-P", "round 2 not dealt")
-        Check(Settings.TotalScoreP = Before + Penalty AndAlso Not FrmScores.Visible, "totals not carried")
+        Check(Settings.TotalScoreW = West AndAlso Not FrmScores.Visible, "totals not carried")
     End Sub
 
     Sub EndOfGame()

@@ -177,7 +177,7 @@ Public Module TestRunner
 
     'Waits for the player's turn, taking a stock card when asked to.
     Friend Sub TakeStock()
-        Check(CBool(CType(Field("Turn"), Boolean())(0)), "not the player's turn")
+        Check(CBool(CType(Field("Turn"), Boolean())(0)), "not the player's turn; hand won: " & HandWon & ", hands " & String.Join(",", CType(Field("NCH"), Integer())))
         T().CmdStock.PerformClick()
     End Sub
 End Module
