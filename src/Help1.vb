@@ -3,6 +3,7 @@ Public Class Help1
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents TxtHelp As New TextBox
+    Friend WithEvents CmdClose As New Button
 
     Public Sub New()
         Text = "Contract RummyII Help"
@@ -32,6 +33,13 @@ Public Class Help1
             "count as penalty points: 2 to 9 are 5, 10 to King 10, Ace and Joker 15.",
             "After round 7 the lowest total wins. Save and Exit on the scores keeps the game for Load.",
             "Keys: F2 new game, F1 help, Ctrl+X exit."})
+        CmdClose.Text = "Close"
+        CmdClose.Dock = DockStyle.Bottom
         Controls.Add(TxtHelp)
+        Controls.Add(CmdClose)
+    End Sub
+
+    Private Sub CmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdClose.Click
+        Me.Close()
     End Sub
 End Class

@@ -20,4 +20,11 @@ Public Class Register
         Controls.Add(LblUnregistered)
         Controls.Add(CmdOK)
     End Sub
+
+    'Once closed, the dialog lets go of the Table that owns it: under Mono the finalizer of a
+    'dialog that still names its owner lays the Table out again from the finalizer thread.
+    Protected Overrides Sub OnFormClosed(ByVal e As FormClosedEventArgs)
+        MyBase.OnFormClosed(e)
+        Owner = Nothing
+    End Sub
 End Class

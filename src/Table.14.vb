@@ -493,6 +493,13 @@ Partial Public Class Table
         AboutBox1.Show()
     End Sub
 
+    'Mono runs the shortcut keys of drop-down items only, so F1 of the top-level Help item is
+    'passed to it here.
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        If keyData = OptionsToolStripMenuItem.ShortcutKeys Then OptionsToolStripMenuItem.PerformClick() : Return True
+        Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
+
     Private Sub OptionsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptionsToolStripMenuItem.Click
         Help1.Show()
         Help1.BringToFront()

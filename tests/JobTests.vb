@@ -8,7 +8,7 @@ Public Module JobTests
         Run("13 Names and speed are saved and shown at once", AddressOf NamesAndSpeed)
         Settings.Speed = 1
         Run("14 About shows name, version and copyright", AddressOf About)
-        Run("15 Help shows the contracts and the controls", AddressOf HelpShows)
+        Run("15 F1 shows Help: the contracts and the controls", AddressOf HelpShows)
         Run("12 Statistics show games won and percentages; Reset zeroes them", AddressOf Statistics)
         Run("2 New game deals round 1 and play starts", AddressOf NewGame)
         Run("2 New game mid-game asks first; No keeps the game", AddressOf NewGameDeclined)
@@ -71,13 +71,14 @@ Public Module JobTests
     End Sub
 
     Sub HelpShows()
-        T().OptionsToolStripMenuItem.PerformClick()
+        GetType(Form).GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(T(), {New Message(), Keys.F1})
         Dim Help = Contract_RummyII.My.MyProject.Forms.Help1
         Check(Help.Visible, "Help not shown")
         For Each Part In {"Two Sets", "One Run-One Set", "Three Runs", "May I", "right-click", "Take Back", "De-Select"}
             Check(Help.TxtHelp.Text.Contains(Part), "Help lacks " & Part)
         Next
-        Help.Close()
+        Help.CmdClose.PerformClick()
+        Check(Not Help.Visible, "Help not closed")
     End Sub
 
     Sub Statistics()
