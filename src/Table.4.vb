@@ -134,6 +134,7 @@ Partial Public Class Table
             LCard(a, a) = 0
             ContractMade(a) = False
             PBotsDiscarded(a) = False
+            Turn(a) = False
         Next
         For b = 1 To 107
             DCard(b) = 0

@@ -12,6 +12,7 @@ Public Module JobTests
         Run("12 Statistics show games won and percentages; Reset zeroes them", AddressOf Statistics)
         Run("2 New game deals round 1 and play starts", AddressOf NewGame)
         Run("2 New game mid-game asks first; No keeps the game", AddressOf NewGameDeclined)
+        Run("4 May I takes the discard and a stock card; Pass declines", AddressOf MayIAndPass)
         Run("4 Take Stock Card puts one stock card in the hand", AddressOf TakeStockCard)
         Run("6 Jokers: a choice or Cancel ends the wait; a value alone is refused", AddressOf Jokers)
         Run("5 Sets: a wrong count is refused, three of a value meld, Take Back undoes", AddressOf MeldSet)
@@ -21,7 +22,6 @@ Public Module JobTests
         Run("5 Two sets make the contract; no lay-off in the same turn", AddressOf MeldContract)
         Run("7 and 3 Right-click discards; West, North and East play and pass the turn", AddressOf DiscardAndBots)
         Run("4 Take Discard Card takes the top discard", AddressOf TakeDiscardCard)
-        Run("4 May I takes the discard and a stock card; Pass declines", AddressOf MayIAndPass)
         Run("5 After the contract a meld label lays off; the last card laid off goes out", AddressOf LayOff)
         Run("9 End of hand: scores, totals, Next Round deals round 2", AddressOf EndOfHand)
         Run("9 After round 7 the lowest total wins a game", AddressOf EndOfGame)
@@ -121,22 +121,23 @@ Public Module JobTests
         Dim Before = Hand()
         TakeStock()
         Dim Added = Hand().Except(Before).ToList()
-        Check(Added.Count = 1 AndAlso Hand().Count = 11, "hand " & Hand().Count)
-        Check(T().TSCardsHand.Text = "Cards Hand: 11", T().TSCardsHand.Text)
+        Check(Added.Count = 1 AndAlso Hand().Count = Before.Count + 1, "hand " & Hand().Count)
+        Check(T().TSCardsHand.Text = "Cards Hand: " & Hand().Count, T().TSCardsHand.Text)
         Check(T().TSPointsHand.Text = "Points Hand: " & Hand().Sum(Function(i) Cards(i).Points), T().TSPointsHand.Text)
     End Sub
 
     Sub MeldSet()
         Dim Three = Find(3, Function(i) Cards(i).Value = 5)
         Arrange(Three)
+        Dim Held = Hand().Count
         Click(Cds(Three(0))) : Click(Cds(Three(1)))
         Click(MeldLabel(8))
         Check(Not Melds(8).Made AndAlso Cds(Three(0)).Top = 560, "two cards made a set")
         For Each c In Three : Click(Cds(c)) : Next
         Click(MeldLabel(7))
-        Check(Melds(7).Made AndAlso Three.All(Function(c) Cards(c).Position = 10) AndAlso Hand().Count = 8, "no set melded")
+        Check(Melds(7).Made AndAlso Three.All(Function(c) Cards(c).Position = 10) AndAlso Hand().Count = Held - 3, "no set melded")
         T().CmdTakeBack.PerformClick()
-        Check(Not Melds(7).Made AndAlso Three.All(Function(c) Cards(c).Position = 0) AndAlso Hand().Count = 11, "not taken back")
+        Check(Not Melds(7).Made AndAlso Three.All(Function(c) Cards(c).Position = 0) AndAlso Hand().Count = Held, "not taken back")
     End Sub
 
     Sub SetOfUnlikeValues()
@@ -238,6 +239,7 @@ Public Module JobTests
         SayMayI = True
         CallTable("MayIRoutineP")
         Check(MayIGain = 2 AndAlso Cards(Top).Position = 0 AndAlso Hand().Count = Before.Count + 2, "May I gave " & MayIGain)
+        CallTable("PlayP") 'the offer came in the player's turn here; the turn goes on as it would
     End Sub
 
     Sub MeldContract()
@@ -273,7 +275,14 @@ Public Module JobTests
         Dim West = Hand(1).Sum(Function(i) Cards(i).Points)
         Check(FrmScores.LblWscore1.Text = CStr(West) AndAlso Points(1, 1) = West, "round column")
         Check(Settings.TotalScoreW = West AndAlso FrmScores.LblWscoreTotal.Text = CStr(West) AndAlso Settings.TotalScoreP = 0, "totals")
+        Dim Said As New List(Of String)
+        Dim Note As EventHandler = Sub(o, e) Said.Add(CType(o, Label).Text)
+        AddHandler T().LblGenInfo.TextChanged, Note : AddHandler T().LblBots.TextChanged, Note
         FrmScores.NextRound.PerformClick()
+        RemoveHandler T().LblGenInfo.TextChanged, Note : RemoveHandler T().LblBots.TextChanged, Note
+        Dim First = Said.First(Function(m) m.Contains(" will play first")).TrimEnd("."c).Split(" "c).Reverse().Skip(3).First()
+        Dim Played = Said.FirstOrDefault(Function(m) m.Contains("will now take Discard or Stock card"))
+        Check(If(First = "Ann", Played Is Nothing, Played IsNot Nothing AndAlso Played.StartsWith(First)), "the dealer's next, " & First & ", did not play first")
         Check(Settings.RoundNumber = 2 AndAlso T().TSRndDetails.Text = "Contract: One Run-One Set." AndAlso MeldLabel(7).Text = "Run-P", "round 2 not dealt")
         Check(Settings.TotalScoreW = West AndAlso Not FrmScores.Visible, "totals not carried")
     End Sub
