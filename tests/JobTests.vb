@@ -24,6 +24,7 @@ Public Module JobTests
         Run("4 Take Discard Card takes the top discard", AddressOf TakeDiscardCard)
         Run("5 After the contract a meld label lays off; the last card laid off goes out", AddressOf LayOff)
         Run("9 End of hand: scores, totals, Next Round deals round 2", AddressOf EndOfHand)
+        Run("5 Round 2: four in a suit lay the run, its low and high ends kept", AddressOf MeldRun)
         Run("9 After round 7 the lowest total wins a game", AddressOf EndOfGame)
         Run("10 Save and Exit keeps the totals and the round", AddressOf SaveAndExit)
     End Sub
@@ -285,6 +286,18 @@ Public Module JobTests
         Check(If(First = "Ann", Played Is Nothing, Played IsNot Nothing AndAlso Played.StartsWith(First)), "the dealer's next, " & First & ", did not play first")
         Check(Settings.RoundNumber = 2 AndAlso T().TSRndDetails.Text = "Contract: One Run-One Set." AndAlso MeldLabel(7).Text = "Run-P", "round 2 not dealt")
         Check(Settings.TotalScoreW = West AndAlso Not FrmScores.Visible, "totals not carried")
+    End Sub
+
+    Sub MeldRun()
+        TakeStock()
+        Dim Suit = Enumerable.Range(4, 4).First(Function(st) Enumerable.Range(5, 4).All(Function(v) Enumerable.Range(1, 104).Any(Function(i) Free(i) AndAlso Cards(i).IntSuit = st AndAlso Cards(i).Value = v)))
+        Dim Four = Enumerable.Range(5, 4).Select(Function(v) Find(1, Function(i) Cards(i).IntSuit = Suit AndAlso Cards(i).Value = v)(0)).ToArray()
+        Arrange(Four)
+        Dim Held = Hand().Count
+        For Each c In Four.Reverse() : Click(Cds(c)) : Next
+        Click(MeldLabel(7))
+        Check(Melds(7).Made AndAlso Melds(7).TCValue = 5 AndAlso Melds(7).BCValue = 8 AndAlso Melds(7).IntSuit = Suit, "no run melded")
+        Check(Four.All(Function(c) Cards(c).Position = 10) AndAlso Hand().Count = Held - 4, "cards not on the meld")
     End Sub
 
     Sub EndOfGame()
