@@ -175,7 +175,7 @@ Public Module TestRunner
         Return Found
     End Function
 
-    'Waits for the player's turn, taking a stock card when asked to.
+    'On the player's turn, takes a stock card through Take Stock Card.
     Friend Sub TakeStock()
         Check(CBool(CType(Field("Turn"), Boolean())(0)), "not the player's turn; hand won: " & HandWon & ", hands " & String.Join(",", CType(Field("NCH"), Integer())))
         T().CmdStock.PerformClick()
