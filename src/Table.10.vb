@@ -178,10 +178,12 @@ Partial Public Class Table
                 If Contract(1) > 0 Then
                     If TwoSameCheck(1) = True Then
                         Contract(2) = 1
+                        AddJokerToSet(Contract(2))
                     Else
                         For K = 13 To 2 Step -1
                             If TwoSameCheck(K) = True Then
                                 Contract(2) = K
+                                AddJokerToSet(Contract(2))
                                 Exit For
                             End If
                         Next K
@@ -680,141 +682,142 @@ Partial Public Class Table
                     If HasRun(Who, 1) = True And HasRun(Who, 2) = True And Contract(1) > 0 Then GotMeld = True
                 End If
             End If
+        End If
 
-            If NumJokers >= 2 Then
-                If GotMeld = False Then
-                    ClearInSetInRun(Who)
-                    Contract(1) = 0
-                    ' Both runs from the in-between check with a natural three-card set.
-                    For K = 4 To 7
-                        If InBetweenCardPlusJokerCheck(Who, 1, K) = True Then Exit For
-                    Next K
-                    For K = 4 To 7
-                        If InBetweenCardPlusJokerCheck(Who, 2, K) = True Then Exit For
-                    Next K
-                    If HasRun(Who, 1) = True And HasRun(Who, 2) = True Then
-                        If ThreeSameCheck(1) = True Then
-                            Contract(1) = 1
-                        Else
-                            For K = 13 To 2 Step -1
-                                If ThreeSameCheck(K) = True Then
-                                    Contract(1) = K
-                                    Exit For
-                                End If
-                            Next K
-                        End If
+        ' Entered for any count of two or more, as in round five.
+        If NumJokers >= 2 Then
+            If GotMeld = False Then
+                ClearInSetInRun(Who)
+                Contract(1) = 0
+                ' Both runs from the in-between check with a natural three-card set.
+                For K = 4 To 7
+                    If InBetweenCardPlusJokerCheck(Who, 1, K) = True Then Exit For
+                Next K
+                For K = 4 To 7
+                    If InBetweenCardPlusJokerCheck(Who, 2, K) = True Then Exit For
+                Next K
+                If HasRun(Who, 1) = True And HasRun(Who, 2) = True Then
+                    If ThreeSameCheck(1) = True Then
+                        Contract(1) = 1
+                    Else
+                        For K = 13 To 2 Step -1
+                            If ThreeSameCheck(K) = True Then
+                                Contract(1) = K
+                                Exit For
+                            End If
+                        Next K
                     End If
-                    If HasRun(Who, 1) = True And HasRun(Who, 2) = True And Contract(1) > 0 Then GotMeld = True
                 End If
+                If HasRun(Who, 1) = True And HasRun(Who, 2) = True And Contract(1) > 0 Then GotMeld = True
+            End If
 
-                If GotMeld = False Then
-                    Contract(1) = 0
-                    ClearInSetInRun(Who)
-                    ' Natural run 1, three-card run 2 plus a joker, and a pair plus a joker.
-                    CheckRunOne(Who)
-                    If HasRun(Who, 1) = True Then
-                        If CheckForRun3(Who, 2) = True Then
-                            AddJokerToRun(Who, 2)
-                            HasRun(Who, 2) = True
-                        End If
-                    End If
-                    If HasRun(Who, 1) = True And HasRun(Who, 2) = True Then
-                        If TwoSameCheck(1) = True Then
-                            Contract(1) = 1
-                            AddJokerToSet(Contract(1))
-                        Else
-                            For K = 13 To 2 Step -1
-                                If TwoSameCheck(K) = True Then
-                                    Contract(1) = K
-                                    AddJokerToSet(Contract(1))
-                                    Exit For
-                                End If
-                            Next K
-                        End If
-                    End If
-                    If Contract(1) > 0 And HasRun(Who, 1) = True And HasRun(Who, 2) = True Then GotMeld = True
-                End If
-
-                If GotMeld = False Then
-                    Contract(1) = 0
-                    ClearInSetInRun(Who)
-                    ' Both runs are tried as three-card runs plus a joker, each on its own, with a
-                    ' natural set. The success test still needs both.
-                    If CheckForRun3(Who, 1) = True Then
-                        AddJokerToRun(Who, 1)
-                        HasRun(Who, 1) = True
-                    End If
+            If GotMeld = False Then
+                Contract(1) = 0
+                ClearInSetInRun(Who)
+                ' Natural run 1, three-card run 2 plus a joker, and a pair plus a joker.
+                CheckRunOne(Who)
+                If HasRun(Who, 1) = True Then
                     If CheckForRun3(Who, 2) = True Then
                         AddJokerToRun(Who, 2)
                         HasRun(Who, 2) = True
                     End If
-                    If HasRun(Who, 1) = True And HasRun(Who, 2) = True Then
-                        If ThreeSameCheck(1) = True Then
-                            Contract(1) = 1
-                        Else
-                            For K = 13 To 2 Step -1
-                                If ThreeSameCheck(K) = True Then
-                                    Contract(1) = K
-                                    Exit For
-                                End If
-                            Next K
-                        End If
-                    End If
-                    If Contract(1) > 0 And HasRun(Who, 1) = True And HasRun(Who, 2) = True Then GotMeld = True
                 End If
-
-                If GotMeld = False Then
-                    ClearInSetInRun(Who)
-                    Contract(1) = 0
-                    ' Run 1 from the in-between check, natural run 2, and a pair plus a joker.
-                    For K = 4 To 7
-                        If InBetweenCardPlusJokerCheck(Who, 1, K) = True Then Exit For
-                    Next K
-                    If HasRun(Who, 1) = True Then
-                        CheckRunTwo(Who)
+                If HasRun(Who, 1) = True And HasRun(Who, 2) = True Then
+                    If TwoSameCheck(1) = True Then
+                        Contract(1) = 1
+                        AddJokerToSet(Contract(1))
+                    Else
+                        For K = 13 To 2 Step -1
+                            If TwoSameCheck(K) = True Then
+                                Contract(1) = K
+                                AddJokerToSet(Contract(1))
+                                Exit For
+                            End If
+                        Next K
                     End If
-                    If HasRun(Who, 1) = True And HasRun(Who, 2) = True Then
-                        If TwoSameCheck(1) = True Then
-                            Contract(1) = 1
-                            AddJokerToSet(Contract(1))
-                        Else
-                            For K = 13 To 2 Step -1
-                                If TwoSameCheck(K) = True Then
-                                    Contract(1) = K
-                                    AddJokerToSet(Contract(1))
-                                    Exit For
-                                End If
-                            Next K
-                        End If
+                End If
+                If Contract(1) > 0 And HasRun(Who, 1) = True And HasRun(Who, 2) = True Then GotMeld = True
+            End If
+
+            If GotMeld = False Then
+                Contract(1) = 0
+                ClearInSetInRun(Who)
+                ' Both runs are tried as three-card runs plus a joker, each on its own, with a
+                ' natural set. The success test still needs both.
+                If CheckForRun3(Who, 1) = True Then
+                    AddJokerToRun(Who, 1)
+                    HasRun(Who, 1) = True
+                End If
+                If CheckForRun3(Who, 2) = True Then
+                    AddJokerToRun(Who, 2)
+                    HasRun(Who, 2) = True
+                End If
+                If HasRun(Who, 1) = True And HasRun(Who, 2) = True Then
+                    If ThreeSameCheck(1) = True Then
+                        Contract(1) = 1
+                    Else
+                        For K = 13 To 2 Step -1
+                            If ThreeSameCheck(K) = True Then
+                                Contract(1) = K
+                                Exit For
+                            End If
+                        Next K
+                    End If
+                End If
+                If Contract(1) > 0 And HasRun(Who, 1) = True And HasRun(Who, 2) = True Then GotMeld = True
+            End If
+
+            If GotMeld = False Then
+                ClearInSetInRun(Who)
+                Contract(1) = 0
+                ' Run 1 from the in-between check, natural run 2, and a pair plus a joker.
+                For K = 4 To 7
+                    If InBetweenCardPlusJokerCheck(Who, 1, K) = True Then Exit For
+                Next K
+                If HasRun(Who, 1) = True Then
+                    CheckRunTwo(Who)
+                End If
+                If HasRun(Who, 1) = True And HasRun(Who, 2) = True Then
+                    If TwoSameCheck(1) = True Then
+                        Contract(1) = 1
+                        AddJokerToSet(Contract(1))
+                    Else
+                        For K = 13 To 2 Step -1
+                            If TwoSameCheck(K) = True Then
+                                Contract(1) = K
+                                AddJokerToSet(Contract(1))
+                                Exit For
+                            End If
+                        Next K
+                    End If
+                End If
+                If HasRun(Who, 1) = True And HasRun(Who, 2) = True And Contract(1) > 0 Then GotMeld = True
+            End If
+
+            If GotMeld = False Then
+                ClearInSetInRun(Who)
+                Contract(1) = 0
+                ' Ace-high run 1, run 2 as a three-card run plus a joker, and a pair plus a
+                ' joker. The success test is inside this branch, so it runs only when the
+                ' ace-high run was found.
+                If AceHighRunCheck(Who, 1) = True Then
+                    If CheckForRun3(Who, 2) = True Then
+                        AddJokerToRun(Who, 2)
+                        HasRun(Who, 2) = True
+                    End If
+                    If TwoSameCheck(1) = True Then
+                        Contract(1) = 1
+                        AddJokerToSet(1)
+                    Else
+                        For K = 13 To 2 Step -1
+                            If TwoSameCheck(K) = True Then
+                                Contract(1) = K
+                                AddJokerToSet(Contract(1))
+                                Exit For
+                            End If
+                        Next K
                     End If
                     If HasRun(Who, 1) = True And HasRun(Who, 2) = True And Contract(1) > 0 Then GotMeld = True
-                End If
-
-                If GotMeld = False Then
-                    ClearInSetInRun(Who)
-                    Contract(1) = 0
-                    ' Ace-high run 1, run 2 as a three-card run plus a joker, and a pair plus a
-                    ' joker. The success test is inside this branch, so it runs only when the
-                    ' ace-high run was found.
-                    If AceHighRunCheck(Who, 1) = True Then
-                        If CheckForRun3(Who, 2) = True Then
-                            AddJokerToRun(Who, 2)
-                            HasRun(Who, 2) = True
-                        End If
-                        If TwoSameCheck(1) = True Then
-                            Contract(1) = 1
-                            AddJokerToSet(1)
-                        Else
-                            For K = 13 To 2 Step -1
-                                If TwoSameCheck(K) = True Then
-                                    Contract(1) = K
-                                    AddJokerToSet(Contract(1))
-                                    Exit For
-                                End If
-                            Next K
-                        End If
-                        If HasRun(Who, 1) = True And HasRun(Who, 2) = True And Contract(1) > 0 Then GotMeld = True
-                    End If
                 End If
             End If
         End If

@@ -240,10 +240,7 @@ Partial Public Class Table
                     CheckRunTwo(Who)
                 End If
                 If HasRun(Who, 2) = True Then
-                    If CheckForRun3(Who, 3) = True Then
-                        HasRun(Who, 3) = True
-                        AddJokerToRun(Who, 3)
-                    End If
+                    CheckRunThree(Who)
                 End If
                 If HasRun(Who, 1) And HasRun(Who, 2) And HasRun(Who, 3) = True Then
                     ReturnVal = True
@@ -500,7 +497,7 @@ Partial Public Class Table
             If Melds(x).Made = True And Melds(x).MeldType = 12 Then
                 For Y = 1 To 104
                     If Cards(Y).Position = Whichbot Then
-                        If Cards(Y).Value = Melds(x).TCValue - 1 Then
+                        If Cards(Y).Value = Melds(x).TCValue - 1 And Cards(Y).IntSuit = Melds(x).IntSuit Then
                             Cards(Y).NoDiscard = True
                         End If
                     End If
@@ -511,7 +508,7 @@ Partial Public Class Table
             If Melds(x).Made = True And Melds(x).MeldType = 12 Then
                 For Y = 1 To 104
                     If Cards(Y).Position = Whichbot Then
-                        If Cards(Y).Value = Melds(x).BCValue + 1 Then
+                        If Cards(Y).Value = Melds(x).BCValue + 1 And Cards(Y).IntSuit = Melds(x).IntSuit Then
                             Cards(Y).NoDiscard = True
                         End If
                     End If
@@ -553,8 +550,8 @@ Partial Public Class Table
 #End Region
 #Region "Discard One In Suit Check"
     ''' <summary>
-    ''' The hand is scanned from index 1. The result is the CardsBots index of the first card in
-    ''' WhichSuit, or 0 when the hand holds none.
+    ''' The hand is scanned from index 1. The result is the CardsBots index of the only card in
+    ''' WhichSuit, or 0 when the hand holds none or more than one.
     ''' </summary>
     Private Function DiscardOneInSuitCheck(ByVal WhichSuit As Integer) As Integer
         Dim x As Integer
@@ -566,7 +563,6 @@ Partial Public Class Table
                 HowMany = HowMany + 1
                 If HowMany = 1 Then
                     X1 = x
-                    Return (X1)
                 ElseIf HowMany > 1 Then
                     Return (0)
                 End If

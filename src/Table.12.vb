@@ -119,8 +119,6 @@ Partial Public Class Table
                             If Cards(CardsBots(I)).NoDiscardPerm = False Then
                                 DiscardTheCard(Whichbot, I)
                                 Exit Sub
-                            Else
-                                Exit Sub
                             End If
                         End If
                     End If
@@ -540,7 +538,7 @@ Partial Public Class Table
                         For X = UBound(CardsBots) To 1 Step -1
                             If Cards(CardsBots(X)).IntSuit = I Then
                                 If Cards(CardsBots(X)).CardNumber <> DiscardTaken Then
-                                    If Cards(CardsBots(X)).InRun = False Or Cards(CardsBots(X)).NoDiscardPerm = True Then
+                                    If Cards(CardsBots(X)).InRun = False Or Cards(CardsBots(X)).NoDiscardPerm = False Then
                                         DiscardTheCard(Whichbot, X)
                                         Exit Sub
                                     End If

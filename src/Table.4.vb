@@ -475,7 +475,7 @@ Partial Public Class Table
             End If
         Next
         ' Only the first adjacent same-suit pair in sorted hand order is tried. NumJokers counts
-        ' only jokers not yet in a set or run, but the loops below do not check that.
+        ' only jokers not yet in a set or run, and the loops below take the first such joker.
         If Inrun(1) > 0 And Inrun(2) > 0 And NumJokers(Who) >= 1 Then
             'If there is a card of the suit two below the pair then a joker fills the gap in between.
             For Ccount = 1 To UBound(CardsBots)
@@ -486,15 +486,14 @@ Partial Public Class Table
                     AndAlso Cards(CardsBots(Ccount)).Value = Cards(Inrun(1)).Value - 2 Then
                     FCard(Who, WhichRun) = Cards(CardsBots(Ccount)).CardNumber 'ace
                     For x = 105 To 107
-                        If Cards(x).Position = Who Then 'joker is a Bot
+                        If Cards(x).Position = Who AndAlso Cards(x).InRun = False AndAlso Cards(x).inSet = False Then 'joker is a Bot
                             SCard(Who, WhichRun) = Cards(x).CardNumber 'joker instead of two.
-                            ' Every joker held by Who is rewritten in this loop, not only the
-                            ' first. SCard ends up with the last one found, and each gets the
-                            ' value one below the pair's low card and that card's suit. Example: a
-                            ' pair 5 and 6 with a 3 in hand makes the joker a 4, giving 3, joker,
-                            ' 5, 6.
+                            ' Only the first free joker held by Who is used. It gets the value one
+                            ' below the pair's low card and that card's suit. Example: a pair 5
+                            ' and 6 with a 3 in hand makes the joker a 4, giving 3, joker, 5, 6.
                             Cards(x).Value = Cards(Inrun(1)).Value - 1 'so that joker is two
                             Cards(x).IntSuit = Cards(Inrun(1)).IntSuit
+                            Exit For
                         End If
                     Next
                     TCard(Who, WhichRun) = Inrun(1) '(three) king
@@ -523,13 +522,13 @@ Partial Public Class Table
                     FCard(Who, WhichRun) = Cards(Inrun(1)).CardNumber 'king
                     SCard(Who, WhichRun) = Cards(Inrun(2)).CardNumber 'queen
                     For x = 105 To 107
-                        If Cards(x).Position = Who Then
+                        If Cards(x).Position = Who AndAlso Cards(x).InRun = False AndAlso Cards(x).inSet = False Then
                             TCard(Who, WhichRun) = Cards(x).CardNumber 'joker (instead of jack)
-                            ' As above, every joker held by Who is rewritten, and TCard keeps the
-                            ' last one. Example: a pair 9 and 10 with a 12 in hand makes the joker
-                            ' an 11, giving 9, 10, joker, 12.
+                            ' As above, only the first free joker is used. Example: a pair 9 and
+                            ' 10 with a 12 in hand makes the joker an 11, giving 9, 10, joker, 12.
                             Cards(x).Value = Cards(Inrun(2)).Value + 1
                             Cards(x).IntSuit = Cards(Inrun(1)).IntSuit
+                            Exit For
                         End If
                     Next
                     LCard(Who, WhichRun) = Cards(CardsBots(Ccount)).CardNumber 'ace

@@ -284,7 +284,7 @@ Partial Public Class Table
             End If
         Next j
         For j = 1 To UBound(CardsBots)
-            If j > 2 AndAlso BlnCheckNextinRun(j, Cards(CardsBots(j)).IntSuit) = True AndAlso Cards(CardsBots(j)).IntSuit = Cards(CardsBots(j - 2)).IntSuit AndAlso Cards(CardsBots(j)).Value = Cards(CardsBots(j)).Value + 2 AndAlso Cards(DCard(NCD)).IntSuit = Cards(CardsBots(j)).IntSuit AndAlso Cards(DCard(NCD)).Value = Cards(CardsBots(j)).Value - 1 Then
+            If j > 2 AndAlso BlnCheckNextinRun(j, Cards(CardsBots(j)).IntSuit) = True AndAlso Cards(CardsBots(j)).IntSuit = Cards(CardsBots(j - 2)).IntSuit AndAlso Cards(CardsBots(j)).Value = Cards(CardsBots(j - 2)).Value + 2 AndAlso Cards(DCard(NCD)).IntSuit = Cards(CardsBots(j)).IntSuit AndAlso Cards(DCard(NCD)).Value = Cards(CardsBots(j)).Value - 1 Then
                 Return True
             End If
         Next j

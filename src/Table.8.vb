@@ -138,6 +138,7 @@ Partial Public Class Table
 
             Next
         End If
+        TheValue = 0
         For M As Integer = 1 To 12
             If Melds(M).MeldType = 12 Then
                 For I As Integer = 105 To 107
@@ -250,6 +251,7 @@ Partial Public Class Table
                     End If
                 End If
             Next
+            If NumMade < 3 Then Return False
             If FCard(Who, 1) <= 0 Or SCard(Who, 1) <= 0 And TCard(Who, 1) <= 0 And LCard(Who, 1) <= 0 Then
                 Return False
 
@@ -276,6 +278,7 @@ Partial Public Class Table
                     End If
                 End If
             Next
+            If NumMade < 3 Then Return False
             If FCard(Who, 1) <= 0 Or SCard(Who, 1) <= 0 And TCard(Who, 1) <= 0 And LCard(Who, 1) <= 0 Then
                 Return False
 
@@ -363,7 +366,7 @@ Partial Public Class Table
         GenInfoBots(Who, " is making Set of Contract")
         For I As Integer = 1 To UBound(CardsBots)
 
-            If Cards(CardsBots(I)).Value = WhatValue Then
+            If Cards(CardsBots(I)).Value = WhatValue And Cards(CardsBots(I)).InRun = False Then
                 NumMade = NumMade + 1
                 ' Each card is moved to the meld and the set is re-sorted as it goes, so the meld
                 ' display stays ordered after every card.
@@ -423,7 +426,7 @@ Partial Public Class Table
                             TCard(Who, WhichRun) = SCard(Who, WhichRun)
                             SCard(Who, WhichRun) = FCard(Who, WhichRun)
                             FCard(Who, WhichRun) = Cards(CardsBots(I)).CardNumber
-                            Cards(CardsBots(I)).IntSuit = Cards(FCard(Who, WhichRun)).IntSuit
+                            Cards(CardsBots(I)).IntSuit = Cards(SCard(Who, WhichRun)).IntSuit
                             HasRun(Who, WhichRun) = True
                             Exit For
                         End If
@@ -464,11 +467,11 @@ Partial Public Class Table
             End If
         Next
 
-        If C = -1 Then
-            ' The loop stops three short of the end so that I + 2 stays inside the hand. The three
+        If C > 0 Then
+            ' The loop stops two short of the end so that I + 2 stays inside the hand. The three
             ' cards must sit next to each other, which depends on the hand being sorted by suit
             ' and rank.
-            For I As Integer = 1 To UBound(CardsBots) - 3
+            For I As Integer = 1 To UBound(CardsBots) - 2
                 If Cards(CardsBots(I)).IntSuit = 4 And Cards(CardsBots(I)).Value = 11 Then
 
                     If Cards(CardsBots(I + 1)).IntSuit = 4 And Cards(CardsBots(I + 1)).Value = 12 Then
@@ -481,10 +484,10 @@ Partial Public Class Table
                             ' Changing the Ace's Value from 1 to 14 ranks it above the King,
                             ' giving the run 11-12-13-14.
                             Cards(C).Value = 14
-                            Cards(FCard(Who, 1)).NoDiscardPerm = True
-                            Cards(SCard(Who, 1)).NoDiscardPerm = True
-                            Cards(TCard(Who, 1)).NoDiscardPerm = True
-                            Cards(LCard(Who, 1)).NoDiscardPerm = True
+                            Cards(FCard(Who, WhichRun)).NoDiscardPerm = True
+                            Cards(SCard(Who, WhichRun)).NoDiscardPerm = True
+                            Cards(TCard(Who, WhichRun)).NoDiscardPerm = True
+                            Cards(LCard(Who, WhichRun)).NoDiscardPerm = True
                             ' Marking the four cards InRun keeps FinalCheckSets and the joker
                             ' routines from using them again.
                             Cards(FCard(Who, WhichRun)).InRun = True
@@ -499,8 +502,8 @@ Partial Public Class Table
             Next
         End If
 
-        If H = -1 Then
-            For I As Integer = 1 To UBound(CardsBots) - 3
+        If H > 0 Then
+            For I As Integer = 1 To UBound(CardsBots) - 2
                 If Cards(CardsBots(I)).IntSuit = 7 And Cards(CardsBots(I)).Value = 11 Then
 
                     If Cards(CardsBots(I + 1)).IntSuit = 7 And Cards(CardsBots(I + 1)).Value = 12 Then
@@ -511,10 +514,10 @@ Partial Public Class Table
                             TCard(Who, WhichRun) = Cards(CardsBots(I + 2)).CardNumber
                             LCard(Who, WhichRun) = H
                             Cards(H).Value = 14
-                            Cards(FCard(Who, 1)).NoDiscardPerm = True
-                            Cards(SCard(Who, 1)).NoDiscardPerm = True
-                            Cards(TCard(Who, 1)).NoDiscardPerm = True
-                            Cards(LCard(Who, 1)).NoDiscardPerm = True
+                            Cards(FCard(Who, WhichRun)).NoDiscardPerm = True
+                            Cards(SCard(Who, WhichRun)).NoDiscardPerm = True
+                            Cards(TCard(Who, WhichRun)).NoDiscardPerm = True
+                            Cards(LCard(Who, WhichRun)).NoDiscardPerm = True
                             Cards(FCard(Who, WhichRun)).InRun = True
                             Cards(SCard(Who, WhichRun)).InRun = True
                             Cards(TCard(Who, WhichRun)).InRun = True
@@ -528,8 +531,8 @@ Partial Public Class Table
 
         End If
 
-        If D = -1 Then
-            For I As Integer = 1 To UBound(CardsBots) - 3
+        If D > 0 Then
+            For I As Integer = 1 To UBound(CardsBots) - 2
                 If Cards(CardsBots(I)).IntSuit = 6 And Cards(CardsBots(I)).Value = 11 Then
 
                     If Cards(CardsBots(I + 1)).IntSuit = 6 And Cards(CardsBots(I + 1)).Value = 12 Then
@@ -540,10 +543,10 @@ Partial Public Class Table
                             TCard(Who, WhichRun) = Cards(CardsBots(I + 2)).CardNumber
                             LCard(Who, WhichRun) = D
                             Cards(D).Value = 14
-                            Cards(FCard(Who, 1)).NoDiscardPerm = True
-                            Cards(SCard(Who, 1)).NoDiscardPerm = True
-                            Cards(TCard(Who, 1)).NoDiscardPerm = True
-                            Cards(LCard(Who, 1)).NoDiscardPerm = True
+                            Cards(FCard(Who, WhichRun)).NoDiscardPerm = True
+                            Cards(SCard(Who, WhichRun)).NoDiscardPerm = True
+                            Cards(TCard(Who, WhichRun)).NoDiscardPerm = True
+                            Cards(LCard(Who, WhichRun)).NoDiscardPerm = True
                             Cards(FCard(Who, WhichRun)).InRun = True
                             Cards(SCard(Who, WhichRun)).InRun = True
                             Cards(TCard(Who, WhichRun)).InRun = True
@@ -557,8 +560,8 @@ Partial Public Class Table
 
         End If
 
-        If S = -1 Then
-            For I As Integer = 1 To UBound(CardsBots) - 3
+        If S > 0 Then
+            For I As Integer = 1 To UBound(CardsBots) - 2
                 If Cards(CardsBots(I)).IntSuit = 5 And Cards(CardsBots(I)).Value = 11 Then
 
                     If Cards(CardsBots(I + 1)).IntSuit = 5 And Cards(CardsBots(I + 1)).Value = 12 Then
@@ -569,10 +572,10 @@ Partial Public Class Table
                             TCard(Who, WhichRun) = Cards(CardsBots(I + 2)).CardNumber
                             LCard(Who, WhichRun) = S
                             Cards(S).Value = 14
-                            Cards(FCard(Who, 1)).NoDiscardPerm = True
-                            Cards(SCard(Who, 1)).NoDiscardPerm = True
-                            Cards(TCard(Who, 1)).NoDiscardPerm = True
-                            Cards(LCard(Who, 1)).NoDiscardPerm = True
+                            Cards(FCard(Who, WhichRun)).NoDiscardPerm = True
+                            Cards(SCard(Who, WhichRun)).NoDiscardPerm = True
+                            Cards(TCard(Who, WhichRun)).NoDiscardPerm = True
+                            Cards(LCard(Who, WhichRun)).NoDiscardPerm = True
                             Cards(FCard(Who, WhichRun)).InRun = True
                             Cards(SCard(Who, WhichRun)).InRun = True
                             Cards(TCard(Who, WhichRun)).InRun = True

@@ -374,6 +374,7 @@ Partial Public Class Table
                     For n = 13 To 2 Step -1
                         If ThreeSameCheck(n) = True Then
                             SetVal = n
+                            Exit For
                         End If
                     Next
                 End If
@@ -477,8 +478,8 @@ Partial Public Class Table
                 Else
                     For n = 13 To 2 Step -1
                         If TwoSameCheck(n) = True Then
-                            AddJokerToSet(SetVal)
                             SetVal = n
+                            AddJokerToSet(SetVal)
                             Exit For
                         End If
                     Next
