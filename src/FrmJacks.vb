@@ -72,7 +72,7 @@ Public Class FrmJacks
             MessageBox.Show(My.Settings.Sname & " you must give the Joker a value " & " - please try again", _
             "Please click value and suit.", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             JokerValue = 0
-            JokerSuit = CByte(Not RBVAce.Checked)
+            JokerSuit = 11
             Me.RBV2.Checked = False
             Me.RBV3.Checked = False
             Me.RBV4.Checked = False

@@ -103,9 +103,10 @@ Module StartingNewGameDealing
         Table.BtnSortSets.Visible = False
         Table.BtnSortSuits.Visible = False
 
-        ' The round number is zeroed and saved before the new hand is dealt, so it stays at zero
-        ' if the program is closed.
+        ' The round number and the totals are zeroed and saved before the new hand is dealt, so
+        ' they stay at zero if the program is closed.
         My.Settings.RoundNumber = 0 ''setting  it to zero
+        My.Settings.TotalScoreP = 0 : My.Settings.TotalScoreW = 0 : My.Settings.TotalScoreN = 0 : My.Settings.TotalScoreE = 0
         my.settings.save() ''so it persist when closed
         Table.SetUpNewHand()
 

@@ -507,9 +507,10 @@ Partial Public Class Table
 
     Private Sub EnterYourNamePleaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnterYourNamePleaseToolStripMenuItem.Click
         Dim Na As String
-        ' InputBox returns an empty string on Cancel, and that string is stored and shown like any
-        ' other name. Passing -1 for both positions keeps the default placement.
+        ' InputBox returns an empty string on Cancel, and then the stored name is kept. Passing -1
+        ' for both positions keeps the default placement.
         Na = InputBox("Please enter your name here", "Your Name", , -1, -1)
+        If Na = "" Then Exit Sub
         My.Settings.Sname = Na
         My.Settings.Save()
         LblPname.Text = My.Settings.Sname
@@ -522,6 +523,7 @@ Partial Public Class Table
         ' The name is saved at once and copied to the West label. The same pattern is used for
         ' North and East below.
         Wn = InputBox("Please enter West name here. Female voice.", "West Name", , -1, -1)
+        If Wn = "" Then Exit Sub
         My.Settings.Wname = Wn
         My.Settings.Save()
         LblWname.Text = My.Settings.Wname
@@ -531,6 +533,7 @@ Partial Public Class Table
     Private Sub EnterNorthNamePleaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnterNorthNamePleaseToolStripMenuItem.Click
         Dim Nn As String
         Nn = InputBox("Please enter North name here. Female voice.", "North Name", , -1, -1)
+        If Nn = "" Then Exit Sub
         My.Settings.Nname = Nn
         My.Settings.Save()
         LblNname.Text = My.Settings.Nname
@@ -540,6 +543,7 @@ Partial Public Class Table
     Private Sub EnterEastNamePleaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnterEastNamePleaseToolStripMenuItem.Click
         Dim En As String
         En = InputBox("Please enter East name here. Male voice.", "East Name", , -1, -1)
+        If En = "" Then Exit Sub
         My.Settings.Ename = En
         My.Settings.Save()
         LblEname.Text = My.Settings.Ename

@@ -147,6 +147,7 @@ Partial Public Class Table
         ' pixels down, so the colour changes across the width.
         lgBrush = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.Width, 5), Color.SaddleBrown, Color.DarkGoldenrod)
         g.FillRectangle(lgBrush, Me.ClientRectangle)
+        lgBrush.Dispose()
     End Sub
 
 #End Region

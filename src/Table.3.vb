@@ -233,6 +233,7 @@ Partial Public Class Table
                                     Cards(p).InRun = True
                                     MoveToMelds(0, CByte(WhichMeld), p)
                                     SortMeldsRun(CByte(WhichMeld))
+                                    Exit For
                                 End If
                             End If
                         End If
@@ -285,7 +286,7 @@ Partial Public Class Table
                 If Melds(WhichMeld).MeldType = 13 Then
                     If PlayingOff Then LayEmOffSetP(WhichMeld)
                 End If
-                If Melds(1).MeldType = 12 Then
+                If Melds(WhichMeld).MeldType = 12 Then
                     If CardTaken = True Then
                         If PlayingOff Then LayEmOffRunP(WhichMeld)
                     End If

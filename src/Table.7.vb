@@ -140,15 +140,16 @@ Partial Public Class Table
         Randomize()
         If My.Settings.RoundNumber = 1 Then
             ' Int(3 * Rnd()) yields only 0, 1 or 2; the next line then moves the deal on one seat.
+            ' The last game's dealer mark is cleared first.
             Dim h As Integer = Int(3 * Rnd())
+            ReDim Deals(3)
             Deals(h) = True
         End If
-        ' Seats are tested in order 0 to 3, and only the first marked one decides which next seat
-        ' is marked, wrapping 3 to 0; with no seat marked, seat 1 is marked.
-        If Deals(0) Then Deals(1) = True Else If Deals(1) Then Deals(2) = True Else If Deals(2) Then Deals(3) = True Else If Deals(3) Then Deals(0) = True Else Deals(1) = True
+        ' The marked seat passes its mark to the next seat, wrapping 3 to 0, so the deal moves on
+        ' one seat each hand; with no seat marked, seat 1 is marked.
+        If Deals(0) Then Deals(0) = False : Deals(1) = True Else If Deals(1) Then Deals(1) = False : Deals(2) = True Else If Deals(2) Then Deals(2) = False : Deals(3) = True Else If Deals(3) Then Deals(3) = False : Deals(0) = True Else Deals(1) = True
 
-        ' Only the first marked seat in order 0 to 3 is taken as dealer, and the next seat,
-        ' wrapping 3 to 0, gets the first turn.
+        ' The marked seat is the dealer, and the next seat, wrapping 3 to 0, gets the first turn.
         If Deals(0) Then
             Turn(1) = True
             GenInfo(My.Settings.Sname & " is Dealing and " & My.Settings.Wname & " will play first.")

@@ -25,6 +25,10 @@ Public Module JobTests
         Run("5 After the contract a meld label lays off; the last card laid off goes out", AddressOf LayOff)
         Run("9 End of hand: scores, totals, Next Round deals round 2", AddressOf EndOfHand)
         Run("5 Round 2: four in a suit lay the run, its low and high ends kept", AddressOf MeldRun)
+        Run("3 Bots lay contracts with jokers and ace-high runs; a pair is no set", AddressOf BotContracts)
+        Run("3 Bots discard, keep run cards, swap jokers and want a discard by the rules", AddressOf BotDiscards)
+        Run("5 A joker taken back from a run swaps with one of two like cards", AddressOf JokerSwapP)
+        Run("2 New game mid-game: Yes clears the totals and deals round 1", AddressOf NewGameMidGame)
         Run("9 After round 7 the lowest total wins a game", AddressOf EndOfGame)
         Run("10 Save and Exit keeps the totals and the round", AddressOf SaveAndExit)
     End Sub
@@ -276,6 +280,7 @@ Public Module JobTests
         Dim West = Hand(1).Sum(Function(i) Cards(i).Points)
         Check(FrmScores.LblWscore1.Text = CStr(West) AndAlso Points(1, 1) = West, "round column")
         Check(Settings.TotalScoreW = West AndAlso FrmScores.LblWscoreTotal.Text = CStr(West) AndAlso Settings.TotalScoreP = 0, "totals")
+        Dim Dealer = Array.IndexOf(CType(Field("Deals"), Boolean()), True)
         Dim Said As New List(Of String)
         Dim Note As EventHandler = Sub(o, e) Said.Add(CType(o, Label).Text)
         AddHandler T().LblGenInfo.TextChanged, Note : AddHandler T().LblBots.TextChanged, Note
@@ -284,6 +289,8 @@ Public Module JobTests
         Dim First = Said.First(Function(m) m.Contains(" will play first")).TrimEnd("."c).Split(" "c).Reverse().Skip(3).First()
         Dim Played = Said.FirstOrDefault(Function(m) m.Contains("will now take Discard or Stock card"))
         Check(If(First = "Ann", Played Is Nothing, Played IsNot Nothing AndAlso Played.StartsWith(First)), "the dealer's next, " & First & ", did not play first")
+        Dim Deals = CType(Field("Deals"), Boolean())
+        Check(Deals.Count(Function(d) d) = 1 AndAlso Deals((Dealer + 1) Mod 4), "the deal did not move on from seat " & Dealer)
         Check(Settings.RoundNumber = 2 AndAlso T().TSRndDetails.Text = "Contract: One Run-One Set." AndAlso MeldLabel(7).Text = "Run-P", "round 2 not dealt")
         Check(Settings.TotalScoreW = West AndAlso Not FrmScores.Visible, "totals not carried")
     End Sub
@@ -298,6 +305,93 @@ Public Module JobTests
         Click(MeldLabel(7))
         Check(Melds(7).Made AndAlso Melds(7).TCValue = 5 AndAlso Melds(7).BCValue = 8 AndAlso Melds(7).IntSuit = Suit, "no run melded")
         Check(Four.All(Function(c) Cards(c).Position = 10) AndAlso Hand().Count = Held - 4, "cards not on the meld")
+    End Sub
+
+    Sub BotContracts()
+        Dim Deal = Function(Round As Integer, Held As Integer()) As String
+                       Bench(Round)
+                       Give(1, Held)
+                       CallTable("MakeContract" & Round & "Bots", 1)
+                       Return String.Join(",", Held.Select(Function(c) Cards(c).DisplayName))
+                   End Function
+        Dim Laid = Function(Sizes As Integer()) Enumerable.Range(0, Sizes.Length).All(Function(i) Melds(i + 1).Made AndAlso Melds(i + 1).NumCardsMelded = Sizes(i)) AndAlso Hand(1).Count = 1
+        'Round 2: an ace-high run; J-Q-K with a joker below; a gap filled low or high by one joker
+        'while a second joker makes up a pair.
+        For Each Held In {New Integer() {CardOf(1, 4), CardOf(11, 4), CardOf(12, 4), CardOf(13, 4), CardOf(5, 5), CardOf(5, 6), CardOf(5, 7), CardOf(2, 7)},
+                          New Integer() {CardOf(11, 6), CardOf(12, 6), CardOf(13, 6), 105, CardOf(5, 5), CardOf(5, 6), CardOf(5, 7), CardOf(2, 7)},
+                          New Integer() {CardOf(3, 4), CardOf(5, 4), CardOf(6, 4), CardOf(9, 5), CardOf(9, 7), 105, 106, CardOf(13, 6)},
+                          New Integer() {CardOf(5, 4), CardOf(6, 4), CardOf(8, 4), CardOf(10, 5), CardOf(10, 7), 105, 106, CardOf(13, 6)}}
+            Dim Named = Deal(2, Held)
+            Check(Laid({4, 3}), "no contract from " & Named)
+        Next
+        'Round 5 with three jokers: a gap run and two pairs, each pair made up by a joker.
+        Dim Five = Deal(5, {CardOf(3, 4), CardOf(5, 4), CardOf(6, 4), CardOf(9, 5), CardOf(9, 7), CardOf(13, 5), CardOf(13, 7), 105, 106, 107, CardOf(2, 6)})
+        Check(Laid({4, 3, 3}), "no contract from " & Five)
+        'Round 6 with exactly two jokers: a natural run, three in a suit and a pair.
+        Dim Six = Deal(6, {CardOf(5, 5), CardOf(6, 5), CardOf(7, 5), CardOf(8, 5), CardOf(9, 6), CardOf(10, 6), CardOf(11, 6), CardOf(12, 4), CardOf(12, 7), 105, 106, CardOf(2, 7)})
+        Check(Laid({4, 4, 3}), "no contract from " & Six)
+        'A pair beside the runs is no set.
+        For Each Round In {2, 6}
+            Bench(Round)
+            Give(1, CardOf(5, 6), CardOf(6, 6), CardOf(7, 6), CardOf(8, 6), CardOf(10, 5), CardOf(11, 5), CardOf(12, 5), CardOf(13, 5), CardOf(9, 4), CardOf(9, 7))
+            CallTable("CheckRunOne", 1) : CallTable("CheckRunTwo", 1)
+            Check(Not CBool(CallTable("FinalCheckSets", 9, 1)), "a pair passed as a set in round " & Round)
+        Next
+    End Sub
+
+    Sub BotDiscards()
+        'The fail-safe passes over a 9 kept for good and discards the next free card.
+        Bench(1)
+        Give(1, CardOf(9, 5), CardOf(5, 7), CardOf(3, 6))
+        Cards(CardOf(9, 5)).NoDiscardPerm = True
+        CallTable("FailSafeDiscard", 1)
+        Check(Hand(1).Count = 2 AndAlso Cards(CardOf(9, 5)).Position = 1 AndAlso Cards(CardOf(5, 7)).Position = 9, "fail-safe: " & Hand(1).Count & " cards")
+        'Round 3, six diamonds: the last one, in a run and kept for good, stays.
+        Bench(3)
+        Give(1, CardOf(2, 4), CardOf(4, 4), CardOf(6, 4), CardOf(8, 4), CardOf(10, 4), CardOf(12, 4), CardOf(3, 7), CardOf(5, 5))
+        Cards(CardOf(12, 4)).InRun = True : Cards(CardOf(12, 4)).NoDiscardPerm = True
+        CallTable("DiscardBotsNoContract", 1)
+        Check(Cards(CardOf(12, 4)).Position = 1 AndAlso Cards(CardOf(10, 4)).Position = 9, "a kept run card was discarded")
+        'Three jokers in a run are swapped for the three cards in hand, once each.
+        Bench(3)
+        Melds(1).Made = True : Melds(1).IntSuit = 6 : Melds(1).NumCardsMelded = 5
+        For Each c In {CardOf(4, 6), 105, 106, 107, CardOf(8, 6)}
+            Cards(c).Position = 10 : Cards(c).InMeld(1) = True
+        Next
+        For j = 105 To 107 : Cards(j).Value = j - 100 : Cards(j).IntSuit = 6 : Next
+        Give(1, CardOf(5, 6), CardOf(6, 6), CardOf(7, 6), CardOf(2, 7), CardOf(3, 7))
+        Dim Swaps As Integer 'a joker's move back to West passes this point once
+        Dim Note As EventHandler = Sub(o, e) If CType(o, PictureBox).Location = New Point(88, 265) Then Swaps += 1
+        For j = 105 To 107 : AddHandler Cds(j).LocationChanged, Note : Next
+        CallTable("SwapJokerCheck", 1)
+        For j = 105 To 107 : RemoveHandler Cds(j).LocationChanged, Note : Next
+        Check(Swaps = 3 AndAlso Enumerable.Range(105, 3).All(Function(j) Cards(j).Position = 1) AndAlso Enumerable.Range(5, 3).All(Function(v) Cards(CardOf(v, 6)).Position = 10), "swaps: " & Swaps)
+        'Round 2: 5, 7 and 8 of hearts with a 6 of clubs between want the 6 of hearts.
+        Bench(2)
+        Give(1, CardOf(5, 6), CardOf(6, 7), CardOf(7, 6), CardOf(8, 6))
+        CType(Field("DCard"), Integer())(1) = CardOf(6, 6) : SetField("NCD", 1) : Cards(CardOf(6, 6)).Position = 9
+        Check(CBool(CallTable("WantDiscardRun2Check", 1)), "the 6 of hearts was not wanted")
+    End Sub
+
+    Sub JokerSwapP()
+        Bench(2)
+        Melds(7).Made = True : Melds(7).IntSuit = 6 : Melds(7).NumCardsMelded = 4
+        For Each c In {CardOf(5, 6), 105, CardOf(7, 6), CardOf(8, 6)}
+            Cards(c).Position = 10 : Cards(c).InMeld(7) = True
+        Next
+        Cards(105).Value = 6 : Cards(105).IntSuit = 6
+        Give(0, CardOf(6, 6), CardOf(6, 6, 1), CardOf(2, 7))
+        CType(Field("Turn"), Boolean())(0) = True
+        Click(MeldLabel(7))
+        Check(Cards(105).Position = 0 AndAlso Cards(105).Value = 14 AndAlso {CardOf(6, 6), CardOf(6, 6, 1)}.Count(Function(c) Cards(c).Position = 10) = 1, "both sixes went to the run")
+    End Sub
+
+    Sub NewGameMidGame()
+        Check(GameStarted AndAlso Settings.TotalScoreW > 0, "no game with totals")
+        Answers.Enqueue(DialogResult.Yes)
+        T().NewToolStripMenuItem.PerformClick()
+        Check(Captions.Last() = "Really start new game?" AndAlso Settings.RoundNumber = 1 AndAlso GameStarted, "round " & Settings.RoundNumber)
+        Check(Settings.TotalScoreP = 0 AndAlso Settings.TotalScoreW = 0 AndAlso Settings.TotalScoreN = 0 AndAlso Settings.TotalScoreE = 0, "totals kept: " & Settings.TotalScoreW)
     End Sub
 
     Sub EndOfGame()

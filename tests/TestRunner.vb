@@ -132,9 +132,9 @@ Public Module TestRunner
         GetType(Contract_RummyII.Table).GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(T(), Value)
     End Sub
 
-    Friend Sub CallTable(ByVal Name As String, ByVal ParamArray Args() As Object)
-        GetType(Contract_RummyII.Table).GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(T(), Args)
-    End Sub
+    Friend Function CallTable(ByVal Name As String, ByVal ParamArray Args() As Object) As Object
+        Return GetType(Contract_RummyII.Table).GetMethod(Name, BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(T(), Args)
+    End Function
 
     Friend Sub Click(ByVal c As Control, Optional ByVal Button As MouseButtons = MouseButtons.Left)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New MouseEventArgs(Button, 1, 5, 5, 0)})
@@ -174,6 +174,26 @@ Public Module TestRunner
         Check(Found.Length = n, "not enough free cards to arrange")
         Return Found
     End Function
+
+    'The card number of a value (1 to 13) in a suit (4 Diamonds, 5 Spades, 6 Hearts, 7 Clubs), of
+    'the first pack or, with Copy 1, the second.
+    Friend Function CardOf(ByVal Value As Integer, ByVal Suit As Integer, Optional ByVal Copy As Integer = 0) As Integer
+        Return (Suit - 4) * 26 + (Value - 1) * 2 + 1 + Copy
+    End Function
+
+    'Clears the table as a new hand of the round does, with every card in the stock.
+    Friend Sub Bench(ByVal Round As Integer)
+        CallTable("ClearNextRound")
+        Settings.RoundNumber = Round
+        CallTable("SetUpLabels")
+    End Sub
+
+    'Gives a seat exactly these cards, as the bots' routines read a hand.
+    Friend Sub Give(ByVal Seat As Integer, ByVal ParamArray Hand() As Integer)
+        For Each c In Hand : Cards(c).Position = Seat : Next
+        CType(Field("NCH"), Integer())(Seat) = Hand.Length
+        CallTable("GetBotsHand", Seat)
+    End Sub
 
     'On the player's turn, takes a stock card through Take Stock Card.
     Friend Sub TakeStock()
