@@ -157,6 +157,9 @@ Partial Public Class Table
 
         ' GotCards is the 1-based index of the next card of the run still to be found.
         Dim GotCards As Integer = 1
+        ' A second or third run follows a RemoveCard that reloads the hand in card-number order,
+        ' where a joker or a high ace comes out of run order; sorting by value puts it back.
+        InvisibleSortHand()
 
         For i = 1 To UBound(CardsBots)
             ' Only the next expected card can match. The four cards must therefore appear in

@@ -314,7 +314,7 @@ Public Module JobTests
                        CallTable("MakeContract" & Round & "Bots", 1)
                        Return String.Join(",", Held.Select(Function(c) Cards(c).DisplayName))
                    End Function
-        Dim Laid = Function(Sizes As Integer()) Enumerable.Range(0, Sizes.Length).All(Function(i) Melds(i + 1).Made AndAlso Melds(i + 1).NumCardsMelded = Sizes(i)) AndAlso Hand(1).Count = 1
+        Dim Laid = Function(Sizes As Integer()) Enumerable.Range(0, Sizes.Length).All(Function(i) Melds(i + 1).Made AndAlso Melds(i + 1).NumCardsMelded = Sizes(i)) AndAlso Hand(1).Count = 1 AndAlso CType(Field("NCH"), Integer())(1) = 1
         'Round 2: an ace-high run; J-Q-K with a joker below; a gap filled low or high by one joker
         'while a second joker makes up a pair.
         For Each Held In {New Integer() {CardOf(1, 4), CardOf(11, 4), CardOf(12, 4), CardOf(13, 4), CardOf(5, 5), CardOf(5, 6), CardOf(5, 7), CardOf(2, 7)},
@@ -327,8 +327,11 @@ Public Module JobTests
         'Round 5 with three jokers: a gap run and two pairs, each pair made up by a joker.
         Dim Five = Deal(5, {CardOf(3, 4), CardOf(5, 4), CardOf(6, 4), CardOf(9, 5), CardOf(9, 7), CardOf(13, 5), CardOf(13, 7), 105, 106, 107, CardOf(2, 6)})
         Check(Laid({4, 3, 3}), "no contract from " & Five)
-        'Round 6 with exactly two jokers: a natural run, three in a suit and a pair.
+        'Round 6 with exactly two jokers: a natural run, three in a suit and a pair; with one
+        'joker: a natural run, J-Q-K with the joker below as the second run, and a set.
         Dim Six = Deal(6, {CardOf(5, 5), CardOf(6, 5), CardOf(7, 5), CardOf(8, 5), CardOf(9, 6), CardOf(10, 6), CardOf(11, 6), CardOf(12, 4), CardOf(12, 7), 105, 106, CardOf(2, 7)})
+        Check(Laid({4, 4, 3}), "no contract from " & Six)
+        Six = Deal(6, {CardOf(5, 5), CardOf(6, 5), CardOf(7, 5), CardOf(8, 5), CardOf(11, 6), CardOf(12, 6), CardOf(13, 6), 105, CardOf(9, 4), CardOf(9, 7), CardOf(9, 5), CardOf(2, 7)})
         Check(Laid({4, 4, 3}), "no contract from " & Six)
         'A pair beside the runs is no set.
         For Each Round In {2, 6}
