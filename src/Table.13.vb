@@ -476,7 +476,7 @@ Partial Public Class Table
                         'Discard Card would make an incomplete run that after covering any gaps using jokers could use to complete this Contract
 
                         'Take the Discard card that helps a lot 
-                        TakeMayI(Who)
+                        TakingDiscard(Who)
 
                         Exit Sub
                     End If
@@ -517,7 +517,7 @@ Partial Public Class Table
 
                             'Take the Discard card as PLAY ON AT ONCE to MAKE QUEER
                             'TAKE THE JOKER IN DECK CARD(as none but Queer takes the deck card)
-                            TakeMayI(Who)
+                            TakingDiscard(Who)
 
                             Exit Sub
                         End If

@@ -26,7 +26,7 @@ Public Module JobTests
         Run("9 End of hand: scores, totals, Next Round deals round 2", AddressOf EndOfHand)
         Run("5 Round 2: four in a suit lay the run, its low and high ends kept", AddressOf MeldRun)
         Run("3 Bots lay contracts with jokers and ace-high runs; a pair is no set", AddressOf BotContracts)
-        Run("3 Bots discard, keep run cards, swap jokers and want a discard by the rules", AddressOf BotDiscards)
+        Run("3 Bots discard, keep run cards, swap jokers, want a discard and play on by the rules", AddressOf BotDiscards)
         Run("5 A joker taken back from a run swaps with one of two like cards", AddressOf JokerSwapP)
         Run("2 New game mid-game: Yes clears the totals and deals round 1", AddressOf NewGameMidGame)
         Run("9 After round 7 the lowest total wins a game", AddressOf EndOfGame)
@@ -374,6 +374,14 @@ Public Module JobTests
         Give(1, CardOf(5, 6), CardOf(6, 7), CardOf(7, 6), CardOf(8, 6))
         CType(Field("DCard"), Integer())(1) = CardOf(6, 6) : SetField("NCD", 1) : Cards(CardOf(6, 6)).Position = 9
         Check(CBool(CallTable("WantDiscardRun2Check", 1)), "the 6 of hearts was not wanted")
+        'Round 7, East's own turn with 20 cards: the wanted discard is taken and play goes on.
+        Bench(7)
+        Dim Fillers = From v In {1, 3, 9, 11, 13} From st In {4, 5, 7} Select CardOf(v, st)
+        Give(3, Fillers.Concat({CardOf(10, 6), CardOf(5, 6), CardOf(6, 7), CardOf(7, 6), CardOf(8, 6)}).ToArray())
+        CType(Field("DCard"), Integer())(1) = CardOf(6, 6) : SetField("NCD", 1) : Cards(CardOf(6, 6)).Position = 9
+        CType(Field("Turn"), Boolean())(3) = True
+        CallTable("MainLoop")
+        Check(CType(Field("Turn"), Boolean())(0) AndAlso Not CType(Field("Turn"), Boolean())(3) AndAlso Cards(CardOf(6, 6)).Position <> 9, "East's turn did not pass on")
     End Sub
 
     Sub JokerSwapP()
