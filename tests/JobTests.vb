@@ -1,5 +1,6 @@
 'One test a job of shared/JOBS.md, then the rules those jobs rest on, run through the game's own
-'menus, buttons and clicks on the one default Table.
+'menus, buttons and clicks on the one default Table; the bots' rules run through the table's own
+'routines on hands that a test deals.
 Public Module JobTests
 
     Sub RunMain()
