@@ -69,7 +69,8 @@ Public Module TestRunner
     End Sub
 
     Private Sub Starter_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Starter.Tick
-        If Not T().Visible Then Return
+        'Mono shows the Table before its Load ends (Register waits inside it): wait for Load's last line.
+        If Not T().Visible OrElse T().LblGenInfo.Text = "General Information" Then Return
         Starter.Stop()
         If Phase = "main" Then JobTests.RunMain() Else JobTests.RunReload()
     End Sub
