@@ -293,7 +293,7 @@ Partial Public Class Table
                             If Cards(Y).CardNumber >= 105 Then
                                 Cards(Y).Value = 0
                             End If
-                            GenInfoBots(Whichbot, Msg5 & Cards(Y).DisplayName)
+                            GenInfoBots(Whichbot, LayingOffMsg & Cards(Y).DisplayName)
                             AddOneToMeld(Whichbot, x, Cards(Y).CardNumber)
                             AnyWinner(Whichbot)
                             ' Every lay-off is followed by AnyWinner. The sub stops at once when
@@ -314,7 +314,7 @@ Partial Public Class Table
                             If Cards(Y).CardNumber >= 105 Then
                                 Cards(Y).Value = 0
                             End If
-                            GenInfoBots(Whichbot, Msg5 & Cards(Y).DisplayName)
+                            GenInfoBots(Whichbot, LayingOffMsg & Cards(Y).DisplayName)
                             AddOneToMeld(Whichbot, x, Cards(Y).CardNumber)
                             AnyWinner(Whichbot)
                             If GameWon = True Or HandWon = True Then Exit Sub
@@ -330,7 +330,7 @@ Partial Public Class Table
                         ' A run card fits when it is one below TCValue in the run's suit.
                         If Cards(Y).Value = Melds(x).TCValue - 1 Then
                             If Cards(Y).IntSuit = Melds(x).IntSuit Then
-                                GenInfoBots(Whichbot, Msg5 & Cards(Y).DisplayName)
+                                GenInfoBots(Whichbot, LayingOffMsg & Cards(Y).DisplayName)
                                 AddOneToMeld(Whichbot, x, Cards(Y).CardNumber)
                                 AnyWinner(Whichbot)
                                 If GameWon = True Or HandWon = True Then Exit Sub
@@ -346,7 +346,7 @@ Partial Public Class Table
                     If Cards(Y).Position = Whichbot Then
                         If Cards(Y).Value = Melds(x).TCValue - 1 Then
                             If Cards(Y).IntSuit = Melds(x).IntSuit Then
-                                GenInfoBots(Whichbot, Msg5 & Cards(Y).DisplayName)
+                                GenInfoBots(Whichbot, LayingOffMsg & Cards(Y).DisplayName)
                                 AddOneToMeld(Whichbot, x, Cards(Y).CardNumber)
                                 AnyWinner(Whichbot)
                                 If GameWon = True Or HandWon = True Then Exit Sub
@@ -363,7 +363,7 @@ Partial Public Class Table
                         ' A run card fits when it is one above BCValue in the run's suit.
                         If Cards(Y).Value = Melds(x).BCValue + 1 Then
                             If Cards(Y).IntSuit = Melds(x).IntSuit Then
-                                GenInfoBots(Whichbot, Msg5 & Cards(Y).DisplayName)
+                                GenInfoBots(Whichbot, LayingOffMsg & Cards(Y).DisplayName)
                                 AddOneToMeld(Whichbot, x, Cards(Y).CardNumber)
                                 AnyWinner(Whichbot)
                                 If GameWon = True Or HandWon = True Then Exit Sub
@@ -379,7 +379,7 @@ Partial Public Class Table
                     If Cards(Y).Position = Whichbot Then
                         If Cards(Y).Value = Melds(x).TCValue - 1 Then
                             If Cards(Y).IntSuit = Melds(x).IntSuit Then
-                                GenInfoBots(Whichbot, Msg5 & Cards(Y).DisplayName)
+                                GenInfoBots(Whichbot, LayingOffMsg & Cards(Y).DisplayName)
                                 AddOneToMeld(Whichbot, x, Cards(Y).CardNumber)
                                 AnyWinner(Whichbot)
                                 If GameWon = True Or HandWon = True Then Exit Sub
@@ -398,7 +398,7 @@ Partial Public Class Table
                             ' before it is added to the meld.
                             If Melds(x).BCValue = 13 Then
                                 If Cards(Y).Value = 1 Then
-                                    GenInfoBots(Whichbot, Msg5 & Cards(Y).DisplayName)
+                                    GenInfoBots(Whichbot, LayingOffMsg & Cards(Y).DisplayName)
                                     Cards(Y).Value = 15
                                     AddOneToMeld(Whichbot, x, Cards(Y).CardNumber)
                                     AnyWinner(Whichbot)
@@ -418,7 +418,7 @@ Partial Public Class Table
                     If Cards(Y).Position = Whichbot Then
                         Cards(Y).Value = Melds(x).Value
                         Cards(Y).IntSuit = 11
-                        GenInfoBots(Whichbot, Msg5 & Cards(Y).Value)
+                        GenInfoBots(Whichbot, LayingOffMsg & Cards(Y).Value)
                         AddOneToMeld(Whichbot, x, Cards(Y).CardNumber)
                         AnyWinner(Whichbot)
                         If GameWon = True Or HandWon = True Then Exit Sub

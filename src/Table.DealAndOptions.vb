@@ -35,22 +35,22 @@ Partial Public Class Table
                 For n = 1 To 8
                     Melds(n).MeldType = 13
                 Next
-                MeldLbl(1).Text = Msg8
-                MeldLbl(2).Text = Msg8
+                MeldLbl(1).Text = SetLabelW
+                MeldLbl(2).Text = SetLabelW
                 MeldLbl(1).BackColor = Color.Cyan
                 MeldLbl(2).BackColor = Color.Cyan
-                MeldLbl(3).Text = Msg7
+                MeldLbl(3).Text = SetLabelN
                 MeldLbl(3).BackColor = Color.SkyBlue
-                MeldLbl(4).Text = Msg7
+                MeldLbl(4).Text = SetLabelN
                 MeldLbl(4).BackColor = Color.SkyBlue
-                MeldLbl(5).Text = Msg6
+                MeldLbl(5).Text = SetLabelE
                 MeldLbl(5).BackColor = Color.LightCoral
-                MeldLbl(6).Text = Msg6
+                MeldLbl(6).Text = SetLabelE
                 MeldLbl(6).BackColor = Color.LightCoral
-                MeldLbl(7).Text = Msg9
+                MeldLbl(7).Text = SetLabelP
                 MeldLbl(7).BackColor = Color.LawnGreen
                 ToolTip1.SetToolTip(MeldLbl(7), "Click to place Set Meld with cards raised.After contract just click label to lay off. Do not click cards hand.")
-                MeldLbl(8).Text = Msg9
+                MeldLbl(8).Text = SetLabelP
                 MeldLbl(8).BackColor = Color.LawnGreen
                 ToolTip1.SetToolTip(MeldLbl(8), "Click to place Set Meld with cards raised.After contract just click label to lay off. Do not click cards hand.")
                 TSRndDetails.Text = "Contract: Two Sets."

@@ -34,18 +34,18 @@ Partial Public Class Table
     ''' The leading and trailing spaces belong to the text, so text joined on either side needs no
     ''' spacing of its own.
     ''' </summary>
-    Private Const Msg5 As String = " is Laying Off  "
+    Private Const LayingOffMsg As String = " is Laying Off  "
     ''' <summary>
     ''' The E, N, W and P endings match the seat letters used in the label names below.
     ''' </summary>
-    Private Const Msg6 As String = "Set-E"
-    Private Const Msg7 As String = "Set-N"
-    Private Const Msg8 As String = "Set-W"
-    Private Const Msg9 As String = "Set-P"
-    Private Const Msg10 As String = "Run-E"
-    Private Const Msg11 As String = "Run-N"
-    Private Const Msg12 As String = "Run-W"
-    Private Const Msg13 As String = "Run-P"
+    Private Const SetLabelE As String = "Set-E"
+    Private Const SetLabelN As String = "Set-N"
+    Private Const SetLabelW As String = "Set-W"
+    Private Const SetLabelP As String = "Set-P"
+    Private Const RunLabelE As String = "Run-E"
+    Private Const RunLabelN As String = "Run-N"
+    Private Const RunLabelW As String = "Run-W"
+    Private Const RunLabelP As String = "Run-P"
     ''' <summary>
     ''' The single As clause makes every name in this list Integer. Bounds are upper indices, so
     ''' each (3, 3) array is 4 by 4, which is 16 entries.
