@@ -446,28 +446,28 @@ Partial Public Class Table
     ''' </summary>
     Private Function AceHighRunCheck(ByVal Who As Integer, WhichRun As Integer) As Boolean
         AceHighRunCheck = False
-        ' Each of H, C, D and S holds the card number of the Ace of one suit in the hand, taken
+        ' Each of C, D, H and S holds the card number of the Ace of one suit in the hand, taken
         ' from suits 4 to 7.
-        Dim H, C, D, S As Integer
+        Dim C, D, H, S As Integer
 
         For I As Integer = 1 To UBound(CardsBots)
             If Cards(CardsBots(I)).Value = 1 Then
                 If Cards(CardsBots(I)).IntSuit = 4 Then
-                    C = Cards(CardsBots(I)).CardNumber
+                    D = Cards(CardsBots(I)).CardNumber
                 End If
                 If Cards(CardsBots(I)).IntSuit = 5 Then
                     S = Cards(CardsBots(I)).CardNumber
                 End If
                 If Cards(CardsBots(I)).IntSuit = 6 Then
-                    D = Cards(CardsBots(I)).CardNumber
+                    H = Cards(CardsBots(I)).CardNumber
                 End If
                 If Cards(CardsBots(I)).IntSuit = 7 Then
-                    H = Cards(CardsBots(I)).CardNumber
+                    C = Cards(CardsBots(I)).CardNumber
                 End If
             End If
         Next
 
-        If C > 0 Then
+        If D > 0 Then
             ' The loop stops two short of the end so that I + 2 stays inside the hand. The three
             ' cards must sit next to each other, which depends on the hand being sorted by suit
             ' and rank.
@@ -480,10 +480,10 @@ Partial Public Class Table
                             FCard(Who, WhichRun) = Cards(CardsBots(I)).CardNumber
                             SCard(Who, WhichRun) = Cards(CardsBots(I + 1)).CardNumber
                             TCard(Who, WhichRun) = Cards(CardsBots(I + 2)).CardNumber
-                            LCard(Who, WhichRun) = C
+                            LCard(Who, WhichRun) = D
                             ' Changing the Ace's Value from 1 to 14 ranks it above the King,
                             ' giving the run 11-12-13-14.
-                            Cards(C).Value = 14
+                            Cards(D).Value = 14
                             Cards(FCard(Who, WhichRun)).NoDiscardPerm = True
                             Cards(SCard(Who, WhichRun)).NoDiscardPerm = True
                             Cards(TCard(Who, WhichRun)).NoDiscardPerm = True
@@ -502,7 +502,7 @@ Partial Public Class Table
             Next
         End If
 
-        If H > 0 Then
+        If C > 0 Then
             For I As Integer = 1 To UBound(CardsBots) - 2
                 If Cards(CardsBots(I)).IntSuit = 7 And Cards(CardsBots(I)).Value = 11 Then
 
@@ -512,8 +512,8 @@ Partial Public Class Table
                             FCard(Who, WhichRun) = Cards(CardsBots(I)).CardNumber
                             SCard(Who, WhichRun) = Cards(CardsBots(I + 1)).CardNumber
                             TCard(Who, WhichRun) = Cards(CardsBots(I + 2)).CardNumber
-                            LCard(Who, WhichRun) = H
-                            Cards(H).Value = 14
+                            LCard(Who, WhichRun) = C
+                            Cards(C).Value = 14
                             Cards(FCard(Who, WhichRun)).NoDiscardPerm = True
                             Cards(SCard(Who, WhichRun)).NoDiscardPerm = True
                             Cards(TCard(Who, WhichRun)).NoDiscardPerm = True
@@ -531,7 +531,7 @@ Partial Public Class Table
 
         End If
 
-        If D > 0 Then
+        If H > 0 Then
             For I As Integer = 1 To UBound(CardsBots) - 2
                 If Cards(CardsBots(I)).IntSuit = 6 And Cards(CardsBots(I)).Value = 11 Then
 
@@ -541,8 +541,8 @@ Partial Public Class Table
                             FCard(Who, WhichRun) = Cards(CardsBots(I)).CardNumber
                             SCard(Who, WhichRun) = Cards(CardsBots(I + 1)).CardNumber
                             TCard(Who, WhichRun) = Cards(CardsBots(I + 2)).CardNumber
-                            LCard(Who, WhichRun) = D
-                            Cards(D).Value = 14
+                            LCard(Who, WhichRun) = H
+                            Cards(H).Value = 14
                             Cards(FCard(Who, WhichRun)).NoDiscardPerm = True
                             Cards(SCard(Who, WhichRun)).NoDiscardPerm = True
                             Cards(TCard(Who, WhichRun)).NoDiscardPerm = True

@@ -302,8 +302,8 @@ Partial Public Class Table
         FrmScores.Visible = True
     End Sub
     Private Sub ShowCardsEndGame()
-        Dim wm As Short, em As Short, nm As Short, ystart As Short
-        ystart = 44 : em = 269 : nm = 0 : wm = 620
+        Dim em As Short, nm As Short, wm As Short, ystart As Short
+        ystart = 44 : nm = 269 : wm = 0 : em = 620
         LblPpoints.Text = My.Settings.Sname & " " & CStr(My.Settings.TotalScoreP)
         LblWpoints.Text = My.Settings.Wname & " " & CStr(My.Settings.TotalScoreW)
         LblNpoints.Text = My.Settings.Nname & " " & CStr(My.Settings.TotalScoreN)
@@ -317,26 +317,26 @@ Partial Public Class Table
         For Ctr = 1 To 107
             If Cards(Ctr).Position = 1 Then
                 Cds(Ctr).Image = Cards(Ctr).Img
-                Cds(Ctr).Location = New Point(CInt(nm), CInt(ystart))
+                Cds(Ctr).Location = New Point(CInt(wm), CInt(ystart))
                 Cds(Ctr).BringToFront()
                 ' The Short suffix keeps the sum a Short under Option Strict.
-                nm += 15s
+                wm += 15s
             End If
         Next Ctr
         For Ctr = 1 To 107
             If Cards(Ctr).Position = 2 Then
                 Cds(Ctr).Image = Cards(Ctr).Img
-                Cds(Ctr).Location = New Point(CInt(em), CInt(ystart))
+                Cds(Ctr).Location = New Point(CInt(nm), CInt(ystart))
                 Cds(Ctr).BringToFront()
-                em += 15s
+                nm += 15s
             End If
         Next Ctr
         For Ctr = 1 To 107
             If Cards(Ctr).Position = 3 Then
                 Cds(Ctr).Image = Cards(Ctr).Img
-                Cds(Ctr).Location = New Point(CInt(wm), CInt(ystart))
+                Cds(Ctr).Location = New Point(CInt(em), CInt(ystart))
                 Cds(Ctr).BringToFront()
-                wm += 15s
+                em += 15s
             End If
         Next Ctr
     End Sub

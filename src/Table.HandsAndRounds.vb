@@ -240,9 +240,9 @@ Partial Public Class Table
     '----------------------------------------------------------------
     Private Sub SortHandAll(ByVal Who As Integer)
         Dim t As Integer = 44
-        Dim l As Integer = 269
-        Dim r As Integer = 0
-        Dim pc As Integer = 620
+        Dim nm As Integer = 269
+        Dim wm As Integer = 0
+        Dim em As Integer = 620
 
         Select Case Who
 
@@ -252,9 +252,9 @@ Partial Public Class Table
                     If Cards(J).Position = 1 Then
                         Cds(J).Image = My.Resources.Back
                         Cds(J).Visible = True
-                        Cds(J).Location = New Point(r, t)
+                        Cds(J).Location = New Point(wm, t)
                         Cds(J).BringToFront()
-                        r += 5
+                        wm += 5
                     End If
                 Next
 
@@ -263,9 +263,9 @@ Partial Public Class Table
                     If Cards(J).Position = 2 Then
                         Cds(J).Image = My.Resources.Back
                         Cds(J).Visible = True
-                        Cds(J).Location = New Point(l, t)
+                        Cds(J).Location = New Point(nm, t)
                         Cds(J).BringToFront()
-                        l += 5
+                        nm += 5
                     End If
                 Next
 
@@ -274,9 +274,9 @@ Partial Public Class Table
                     If Cards(J).Position = 3 Then
                         Cds(J).Image = My.Resources.Back
                         Cds(J).Visible = True
-                        Cds(J).Location = New Point(pc, t)
+                        Cds(J).Location = New Point(em, t)
                         Cds(J).BringToFront()
-                        pc += 5
+                        em += 5
                     End If
                 Next
 
