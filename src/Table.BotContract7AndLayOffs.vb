@@ -8,16 +8,16 @@ Partial Public Class Table
 #Region "The Contract Bots"
     'I have just attempted to rewrite melding code to make it cleaner and faster. It will reduce the run time of each bot but their may be some mistakes...
     Private Sub MakeContract7Bots(ByVal Who As Integer)
-        Dim ReturnVal As Boolean = False
+        Dim GotCon As Boolean = False
         ArrangeMeldNumbers(Who) 'This will organized all the melds into one place. Also; they are now resembled as the real melds were a person with real cards.
         GetBotsHand(Who) 'This organize the hand and cards for the bot to lay down.
         InvisibleSortHand()
         Dim Jokers As Integer = NumJokers(Who)
 
-        ' Each attempt below runs only while ReturnVal is still False, so the first combination
+        ' Each attempt below runs only while GotCon is still False, so the first combination
         ' that fills all three runs wins. Each attempt calls ClearInSetInRun first so InSet and
         ' InRun flags from a failed attempt do not carry over.
-        If ReturnVal = False Then 'First Checks for natural runs
+        If GotCon = False Then 'First Checks for natural runs
             ClearInSetInRun(Who)
             CheckRunOne(Who)
             ' Runs are filled in order 1, 2, 3. A later run is only tried once the one before it
@@ -31,11 +31,11 @@ Partial Public Class Table
             ' In VB "=" binds tighter than "And", so this reads HasRun 1 And HasRun 2 And (HasRun
             ' 3 = True). That is true only when all three runs are set.
             If HasRun(Who, 1) And HasRun(Who, 2) And HasRun(Who, 3) = True Then
-                ReturnVal = True
+                GotCon = True
             End If
         End If
 
-        If ReturnVal = False Then 'Same as last but for Ace high natural run.
+        If GotCon = False Then 'Same as last but for Ace high natural run.
             ClearInSetInRun(Who)
             If AceHighRunCheck(Who, 1) = True Then
                 CheckRunTwo(Who)
@@ -44,39 +44,39 @@ Partial Public Class Table
                 CheckRunThree(Who)
             End If
             If HasRun(Who, 1) And HasRun(Who, 2) And HasRun(Who, 3) = True Then
-                ReturnVal = True
+                GotCon = True
             End If
         End If
 
         ' These branches are chosen by the joker count taken before any search. With three jokers,
         ' the three-joker, two-joker and one-joker attempts are all tried, in that order.
         If Jokers = 3 Then 'Next wil check the three jokers. There are almost as many possibilities with three jokers as with none so some duplicate code is unavoidable.
-            If ReturnVal = False Then 'First checks the three jokers only one Natural run of two.
+            If GotCon = False Then 'First checks the three jokers only one Natural run of two.
                 ClearInSetInRun(Who)
-                Dim Alpha As Integer
-                ' Alpha 4 to 7 is passed to InBetweenCardPlusJokerCheck. The loop stops at the
-                ' first value that succeeds.
-                For Alpha = 4 To 7
-                    If InBetweenCardPlusJokerCheck(Who, 1, Alpha) = True Then
+                Dim TheSuit As Integer
+                ' Each suit 4 to 7 is passed to InBetweenCardPlusJokerCheck. The loop stops at the
+                ' first suit that succeeds.
+                For TheSuit = 4 To 7
+                    If InBetweenCardPlusJokerCheck(Who, 1, TheSuit) = True Then
                         Exit For
                     End If
                 Next
-                For Alpha = 4 To 7
-                    If InBetweenCardPlusJokerCheck(Who, 2, Alpha) = True Then
+                For TheSuit = 4 To 7
+                    If InBetweenCardPlusJokerCheck(Who, 2, TheSuit) = True Then
                         Exit For
                     End If
                 Next
-                For Alpha = 4 To 7
-                    If InBetweenCardPlusJokerCheck(Who, 3, Alpha) = True Then
+                For TheSuit = 4 To 7
+                    If InBetweenCardPlusJokerCheck(Who, 3, TheSuit) = True Then
                         Exit For
                     End If
                 Next
                 If HasRun(Who, 1) And HasRun(Who, 2) And HasRun(Who, 3) = True Then
-                    ReturnVal = True
+                    GotCon = True
                 End If
             End If
 
-            If ReturnVal = False Then 'No natural run of three, two Jokers in the first run. Jokers can go anywhere
+            If GotCon = False Then 'No natural run of three, two Jokers in the first run. Jokers can go anywhere
                 ClearInSetInRun(Who)
                 If CheckForRun3(Who, 1) = True Then
                     AddJokerToRun(Who, 1)
@@ -95,13 +95,13 @@ Partial Public Class Table
                     End If
                 End If
                 If HasRun(Who, 1) And HasRun(Who, 2) And HasRun(Who, 3) = True Then
-                    ReturnVal = True
+                    GotCon = True
                 End If
             End If
         End If
 
         If Jokers >= 2 Then 'Next will check two jokers. +/- One full Natural Run., There are almost as many options with two jokers as with none so some code overlap is unavoidable,
-            If ReturnVal = False Then 'Checks for one run of three and a Joker run with two Jokers.
+            If GotCon = False Then 'Checks for one run of three and a Joker run with two Jokers.
                 ClearInSetInRun(Who)
                 If CheckForRun3(Who, 1) = True Then
                     AddJokerToRun(Who, 1)
@@ -117,15 +117,15 @@ Partial Public Class Table
                     CheckRunThree(Who)
                 End If
                 If HasRun(Who, 1) And HasRun(Who, 2) And HasRun(Who, 3) = True Then
-                    ReturnVal = True
+                    GotCon = True
                 End If
             End If
 
-            If ReturnVal = False Then 'Checks for much an in between run with just two jokers and a run of 3
+            If GotCon = False Then 'Checks for much an in between run with just two jokers and a run of 3
                 ClearInSetInRun(Who)
-                Dim Alpha As Integer
-                For Alpha = 4 To 7
-                    If InBetweenCardPlusJokerCheck(Who, 1, Alpha) = True Then
+                Dim TheSuit As Integer
+                For TheSuit = 4 To 7
+                    If InBetweenCardPlusJokerCheck(Who, 1, TheSuit) = True Then
                         Exit For
                     End If
                 Next
@@ -139,11 +139,11 @@ Partial Public Class Table
                     CheckRunThree(Who)
                 End If
                 If HasRun(Who, 1) And HasRun(Who, 2) And HasRun(Who, 3) = True Then
-                    ReturnVal = True
+                    GotCon = True
                 End If
             End If
 
-            If ReturnVal = False Then 'Checks for a two Jokers with a Ace High run and a run of three.
+            If GotCon = False Then 'Checks for a two Jokers with a Ace High run and a run of three.
                 ClearInSetInRun(Who)
                 If AceHighRunCheck(Who, 1) = True Then
                     If CheckForRun3(Who, 2) = True Then
@@ -159,11 +159,11 @@ Partial Public Class Table
                     End If
                 End If
                 If HasRun(Who, 1) And HasRun(Who, 2) And HasRun(Who, 3) = True Then
-                    ReturnVal = True
+                    GotCon = True
                 End If
             End If
 
-            If ReturnVal = False Then 'Checks for Two Jokers with a Ace High run and a month run
+            If GotCon = False Then 'Checks for Two Jokers with a Ace High run and a month run
                 ClearInSetInRun(Who)
                 If AceHighRunCheck(Who, 1) = True Then
                     If CheckForRun3(Who, 2) = True Then
@@ -175,13 +175,13 @@ Partial Public Class Table
                     CheckRunThree(Who)
                 End If
                 If HasRun(Who, 1) And HasRun(Who, 2) And HasRun(Who, 3) = True Then
-                    ReturnVal = True
+                    GotCon = True
                 End If
             End If
         End If
 
         If Jokers >= 1 Then 'Next will check one joker. +/- Two partial natural runs and a run of three.
-            If ReturnVal = False Then 'Checks for a run of three and two partial runs
+            If GotCon = False Then 'Checks for a run of three and two partial runs
                 ClearInSetInRun(Who)
                 If CheckForRun3(Who, 1) = True Then
                     AddJokerToRun(Who, 1)
@@ -194,16 +194,16 @@ Partial Public Class Table
                     CheckRunThree(Who)
                 End If
                 If HasRun(Who, 1) And HasRun(Who, 2) And HasRun(Who, 3) = True Then
-                    ReturnVal = True
+                    GotCon = True
                 End If
             End If
 
 
-            If ReturnVal = False Then 'Checks for a In Between run plus a Partial run
+            If GotCon = False Then 'Checks for a In Between run plus a Partial run
                 ClearInSetInRun(Who)
-                Dim Alpha As Integer
-                For Alpha = 4 To 7
-                    If InBetweenCardPlusJokerCheck(Who, 1, Alpha) = True Then
+                Dim TheSuit As Integer
+                For TheSuit = 4 To 7
+                    If InBetweenCardPlusJokerCheck(Who, 1, TheSuit) = True Then
                         Exit For
                     End If
                 Next
@@ -213,12 +213,12 @@ Partial Public Class Table
                         CheckRunThree(Who)
                     End If
                     If HasRun(Who, 1) And HasRun(Who, 2) And HasRun(Who, 3) = True Then
-                        ReturnVal = True
+                        GotCon = True
                     End If
                 End If
             End If
 
-            If ReturnVal = False Then 'Checks far a Ace High run plus Partial Run and Natural run of three
+            If GotCon = False Then 'Checks far a Ace High run plus Partial Run and Natural run of three
                 ClearInSetInRun(Who)
                 If AceHighRunCheck(Who, 1) = True Then
                     CheckRunTwo(Who)
@@ -230,11 +230,11 @@ Partial Public Class Table
                     End If
                 End If
                 If HasRun(Who, 1) And HasRun(Who, 2) And HasRun(Who, 3) = True Then
-                    ReturnVal = True
+                    GotCon = True
                 End If
             End If
 
-            If ReturnVal = False Then 'Checks far a Ace High run plus Partial Run and Month Run
+            If GotCon = False Then 'Checks far a Ace High run plus Partial Run and Month Run
                 ClearInSetInRun(Who)
                 If AceHighRunCheck(Who, 1) = True Then
                     CheckRunTwo(Who)
@@ -243,12 +243,12 @@ Partial Public Class Table
                     CheckRunThree(Who)
                 End If
                 If HasRun(Who, 1) And HasRun(Who, 2) And HasRun(Who, 3) = True Then
-                    ReturnVal = True
+                    GotCon = True
                 End If
             End If
         End If
 
-        If ReturnVal = True Then 'If the return value is still true. The bit will works.
+        If GotCon = True Then 'If the return value is still true. The bit will works.
             If HasRun(Who, 1) And HasRun(Who, 2) And HasRun(Who, 3) = True Then
                 ' Nothing is laid down unless FinalCheckRuns passes for all three runs. Exit Sub
                 ' then skips the re-scan below.
@@ -598,43 +598,43 @@ Partial Public Class Table
 #End Region
 #Region "Check for Run of Three"
     Private Function CheckForRun3(ByVal Who As Integer, ByVal WhichRun As Integer) As Boolean
-        Dim FColor As Integer
-        Dim Alpha As Integer = 1
-        Dim Beta As Integer
+        Dim TheSuit As Integer
+        Dim ThisCard As Integer = 1
+        Dim NextCard As Integer
         Dim Run As Integer
-        Dim GreenRun As Integer
+        Dim ThisRun As Integer
         ' The hand is reloaded and sorted on every call, because CheckNextInRun works on
         ' neighbouring positions in CardsBots.
         GetBotsHand(Who)
 
         InvisibleSortHand()
         Run = 0
-        GreenRun = 0
-        ' CheckNextInRun returns the index of the next card in the same run, or 0. GreenRun counts
-        ' links, not cards, so GreenRun = 2 means three cards in a row. For example, 5, 6 and 7 of
+        ThisRun = 0
+        ' CheckNextInRun returns the index of the next card in the same run, or 0. ThisRun counts
+        ' links, not cards, so ThisRun = 2 means three cards in a row. For example, 5, 6 and 7 of
         ' one suit give two links.
-        Do Until Alpha = UBound(CardsBots) + 1
-            FColor = Cards(CardsBots(Alpha)).IntSuit
-            Beta = CheckNextInRun(Alpha, FColor)
-            If Beta > 0 Then
-                If Run = 0 Then Run = Alpha
-                Alpha = Beta
-                GreenRun = GreenRun + 1
+        Do Until ThisCard = UBound(CardsBots) + 1
+            TheSuit = Cards(CardsBots(ThisCard)).IntSuit
+            NextCard = CheckNextInRun(ThisCard, TheSuit)
+            If NextCard > 0 Then
+                If Run = 0 Then Run = ThisCard
+                ThisCard = NextCard
+                ThisRun = ThisRun + 1
             Else
 
                 ' Only a chain of exactly two links is taken here. A longer chain is reset and
                 ' skipped, and CheckRunThree is the one that takes chains of three or more links.
-                If GreenRun = 2 Then
+                If ThisRun = 2 Then
                     FCard(Who, WhichRun) = Cards(CardsBots(Run)).CardNumber
                     ' The scan looks for the cards one and two above the start card in the same
                     ' suit, skipping the start card itself. It stops once the third card is found,
                     ' so FCard, SCard and TCard hold card numbers, not hand indexes.
-                    For Beta = 1 To UBound(CardsBots)
-                        If CardsBots(Beta) <> FCard(Who, WhichRun) Then
-                            If Cards(CardsBots(Beta)).Value = Cards(CardsBots(Run)).Value + 1 And Cards(CardsBots(Beta)).IntSuit = Cards(CardsBots(Run)).IntSuit Then
-                                SCard(Who, WhichRun) = Cards(CardsBots(Beta)).CardNumber
-                            ElseIf Cards(CardsBots(Beta)).Value = Cards(CardsBots(Run)).Value + 2 And Cards(CardsBots(Beta)).IntSuit = Cards(CardsBots(Run)).IntSuit Then
-                                TCard(Who, WhichRun) = Cards(CardsBots(Beta)).CardNumber
+                    For NextCard = 1 To UBound(CardsBots)
+                        If CardsBots(NextCard) <> FCard(Who, WhichRun) Then
+                            If Cards(CardsBots(NextCard)).Value = Cards(CardsBots(Run)).Value + 1 And Cards(CardsBots(NextCard)).IntSuit = Cards(CardsBots(Run)).IntSuit Then
+                                SCard(Who, WhichRun) = Cards(CardsBots(NextCard)).CardNumber
+                            ElseIf Cards(CardsBots(NextCard)).Value = Cards(CardsBots(Run)).Value + 2 And Cards(CardsBots(NextCard)).IntSuit = Cards(CardsBots(Run)).IntSuit Then
+                                TCard(Who, WhichRun) = Cards(CardsBots(NextCard)).CardNumber
                                 Exit For
                             End If
                         End If
@@ -662,8 +662,8 @@ Partial Public Class Table
                     SCard(Who, WhichRun) = 0
                     TCard(Who, WhichRun) = 0
                     Run = 0
-                    GreenRun = 0
-                    Alpha = Alpha + 1
+                    ThisRun = 0
+                    ThisCard = ThisCard + 1
                 End If
             End If
         Loop
@@ -671,35 +671,35 @@ Partial Public Class Table
 #End Region
 #Region "Check Run Three"
     Private Sub CheckRunThree(ByVal Who As Integer)
-        Dim Alpha As Integer = 1
-        Dim FColor As Integer
+        Dim ThisCard As Integer = 1
+        Dim TheSuit As Integer
         Dim Run As Integer
-        Dim GreenRun As Integer
-        Dim Beta As Integer
+        Dim ThisRun As Integer
+        Dim NextCard As Integer
         InvisibleSortHand()
         ' CInt(Nothing) is 0, so Run = 0 still means no start card yet.
         Run = CInt(Nothing)
-        GreenRun = 0
-        Do Until Alpha = UBound(CardsBots) + 1
-            FColor = Cards(CardsBots(Alpha)).IntSuit
-            Beta = CheckNextInRun(Alpha, FColor)
-            If Beta > 0 Then
-                If Run = 0 Then Run = Alpha
-                Alpha = Beta
-                GreenRun = GreenRun + 1
+        ThisRun = 0
+        Do Until ThisCard = UBound(CardsBots) + 1
+            TheSuit = Cards(CardsBots(ThisCard)).IntSuit
+            NextCard = CheckNextInRun(ThisCard, TheSuit)
+            If NextCard > 0 Then
+                If Run = 0 Then Run = ThisCard
+                ThisCard = NextCard
+                ThisRun = ThisRun + 1
             Else
-                ' GreenRun >= 3 means at least four cards in a row. Only the first four from the
+                ' ThisRun >= 3 means at least four cards in a row. Only the first four from the
                 ' start card are recorded, and LCard takes the fourth.
-                If GreenRun >= 3 Then
+                If ThisRun >= 3 Then
                     FCard(Who, 3) = Cards(CardsBots(Run)).CardNumber
-                    For Beta = 1 To UBound(CardsBots)
-                        If CardsBots(Beta) <> FCard(Who, 3) Then
-                            If Cards(CardsBots(Beta)).Value = Cards(CardsBots(Run)).Value + 1 And Cards(CardsBots(Beta)).IntSuit = Cards(CardsBots(Run)).IntSuit Then
-                                SCard(Who, 3) = Cards(CardsBots(Beta)).CardNumber
-                            ElseIf Cards(CardsBots(Beta)).Value = Cards(CardsBots(Run)).Value + 2 And Cards(CardsBots(Beta)).IntSuit = Cards(CardsBots(Run)).IntSuit Then
-                                TCard(Who, 3) = Cards(CardsBots(Beta)).CardNumber
-                            ElseIf Cards(CardsBots(Beta)).Value = Cards(CardsBots(Run)).Value + 3 And Cards(CardsBots(Beta)).IntSuit = Cards(CardsBots(Run)).IntSuit Then
-                                LCard(Who, 3) = Cards(CardsBots(Beta)).CardNumber
+                    For NextCard = 1 To UBound(CardsBots)
+                        If CardsBots(NextCard) <> FCard(Who, 3) Then
+                            If Cards(CardsBots(NextCard)).Value = Cards(CardsBots(Run)).Value + 1 And Cards(CardsBots(NextCard)).IntSuit = Cards(CardsBots(Run)).IntSuit Then
+                                SCard(Who, 3) = Cards(CardsBots(NextCard)).CardNumber
+                            ElseIf Cards(CardsBots(NextCard)).Value = Cards(CardsBots(Run)).Value + 2 And Cards(CardsBots(NextCard)).IntSuit = Cards(CardsBots(Run)).IntSuit Then
+                                TCard(Who, 3) = Cards(CardsBots(NextCard)).CardNumber
+                            ElseIf Cards(CardsBots(NextCard)).Value = Cards(CardsBots(Run)).Value + 3 And Cards(CardsBots(NextCard)).IntSuit = Cards(CardsBots(Run)).IntSuit Then
+                                LCard(Who, 3) = Cards(CardsBots(NextCard)).CardNumber
                                 Exit For
                             End If
                         End If
@@ -721,8 +721,8 @@ Partial Public Class Table
                     TCard(Who, 3) = 0
                     LCard(Who, 3) = 0
                     Run = CInt(Nothing)
-                    GreenRun = 0
-                    Alpha = Alpha + 1
+                    ThisRun = 0
+                    ThisCard = ThisCard + 1
                 End If
             End If
         Loop

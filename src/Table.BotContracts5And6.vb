@@ -14,7 +14,7 @@ Partial Public Class Table
         'Two sets and a run
         Dim Contract(2) As Integer 'slot 0 is ignored
         Dim GotMeld As Boolean
-        Dim NumJokers As Integer
+        Dim NumJ As Integer
         ' Called before anything else in the routine. WhichMeld1 to WhichMeld3 are read when the
         ' melds are laid down.
         ArrangeMeldNumbers(Who)
@@ -25,9 +25,8 @@ Partial Public Class Table
 
         GetBotsHand(Who)
         InvisibleSortHand()
-        ' The local NumJokers hides the member of the same name, so Me. is needed to reach the
-        ' bot's own count. The count is read after the hand is loaded and sorted.
-        NumJokers = Me.NumJokers(Who)
+        ' The count is read after the hand is loaded and sorted.
+        NumJ = NumJokers(Who)
 
         ' GotMeld is always False at this point, so the first attempt always runs. It uses a
         ' natural run and two natural three-card sets, with no jokers.
@@ -108,7 +107,7 @@ Partial Public Class Table
             End If
         End If
 
-        If NumJokers = 3 Then 'technically 3 or more
+        If NumJ = 3 Then 'technically 3 or more
             If GotMeld = False Then
                 Contract(1) = 0
                 Contract(2) = 0
@@ -195,7 +194,7 @@ Partial Public Class Table
 
         ' Entered for any count of two or more, so a bot with three jokers that failed above also
         ' tries these layouts.
-        If NumJokers >= 2 Then
+        If NumJ >= 2 Then
             If GotMeld = False Then
                 Contract(1) = 0
                 Contract(2) = 0
@@ -347,7 +346,7 @@ Partial Public Class Table
 
         ' Entered only when the count is exactly one. Larger counts already tried this natural-run
         ' layout above with a joker in each set.
-        If NumJokers = 1 Then
+        If NumJ = 1 Then
             If GotMeld = False Then
                 Contract(1) = 0
                 Contract(2) = 0
@@ -386,7 +385,7 @@ Partial Public Class Table
 
         ' Entered for any joker count. The one joker goes into the three-card run and both sets
         ' must be natural.
-        If NumJokers >= 1 Then
+        If NumJ >= 1 Then
             If GotMeld = False Then
                 Contract(1) = 0
                 Contract(2) = 0
@@ -422,7 +421,7 @@ Partial Public Class Table
         End If
 
         ' Natural run, a natural three-card set, and a pair plus a joker.
-        If NumJokers >= 1 Then
+        If NumJ >= 1 Then
             If GotMeld = False Then
                 ClearInSetInRun(Who)
                 Contract(1) = 0
@@ -460,7 +459,7 @@ Partial Public Class Table
 
         ' Run from the in-between check with two natural three-card sets. No joker call is visible
         ' outside that check.
-        If NumJokers >= 1 Then
+        If NumJ >= 1 Then
             If GotMeld = False Then
                 ClearInSetInRun(Who)
                 Contract(1) = 0
@@ -533,7 +532,7 @@ Partial Public Class Table
         ' 2 Runs and 1 set
         Dim Contract(2) As Integer
         Dim GotMeld As Boolean
-        Dim NumJokers As Integer
+        Dim NumJ As Integer
 
         ArrangeMeldNumbers(Who)
         ' As in round five, the first layout that succeeds blocks all later ones.
@@ -541,7 +540,7 @@ Partial Public Class Table
 
         GetBotsHand(Who)
         InvisibleSortHand()
-        NumJokers = Me.NumJokers(Who)
+        NumJ = NumJokers(Who)
 
         If GotMeld = False Then
             Contract(1) = 0
@@ -593,7 +592,7 @@ Partial Public Class Table
 
         ' Three-joker layouts follow, each building both runs with joker help and usually a pair
         ' plus a joker.
-        If NumJokers = 3 Then 'technically 3 or more
+        If NumJ = 3 Then 'technically 3 or more
             If GotMeld = False Then
                 ClearInSetInRun(Who)
                 Contract(1) = 0
@@ -685,7 +684,7 @@ Partial Public Class Table
         End If
 
         ' Entered for any count of two or more, as in round five.
-        If NumJokers >= 2 Then
+        If NumJ >= 2 Then
             If GotMeld = False Then
                 ClearInSetInRun(Who)
                 Contract(1) = 0
@@ -823,7 +822,7 @@ Partial Public Class Table
         End If
 
         ' Layouts using a single joker, entered for any joker count.
-        If NumJokers >= 1 Then
+        If NumJ >= 1 Then
             If GotMeld = False Then
                 Contract(1) = 0
                 ClearInSetInRun(Who)

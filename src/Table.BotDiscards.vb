@@ -246,21 +246,21 @@ Partial Public Class Table
     ''' </summary>
     Private Function DiscardTwoSameCheck() As Integer
         Dim I As Integer
-        Dim Value As Integer
+        Dim HowMany As Integer
         Dim X As Integer
         DiscardTwoSameCheck = 0
 
         For I = 1 To 13
-            Value = 0
+            HowMany = 0
 
             For X = 1 To UBound(CardsBots)
-                ' Value restarts at 0 for each rank, so only two cards of this exact rank and suit
+                ' HowMany restarts at 0 for each rank, so only two cards of this exact rank and suit
                 ' count. For example, two 8s of suit 4 return the position of the second 8.
                 If Cards(CardsBots(X)).Value = I And Cards(CardsBots(X)).IntSuit = 4 Then
 
-                    Value += 1
+                    HowMany += 1
 
-                    If Value = 2 Then
+                    If HowMany = 2 Then
                         Return X
                     End If
                 End If
@@ -268,14 +268,14 @@ Partial Public Class Table
 
         Next
         For I = 1 To 13
-            Value = 0
+            HowMany = 0
 
             For X = 1 To UBound(CardsBots)
                 If Cards(CardsBots(X)).Value = I And Cards(CardsBots(X)).IntSuit = 7 Then
 
-                    Value += 1
+                    HowMany += 1
 
-                    If Value = 2 Then
+                    If HowMany = 2 Then
                         Return X
                     End If
                 End If
@@ -283,14 +283,14 @@ Partial Public Class Table
 
         Next
         For I = 1 To 13
-            Value = 0
+            HowMany = 0
 
             For X = 1 To UBound(CardsBots)
                 If Cards(CardsBots(X)).Value = I And Cards(CardsBots(X)).IntSuit = 6 Then
 
-                    Value += 1
+                    HowMany += 1
 
-                    If Value = 2 Then
+                    If HowMany = 2 Then
                         Return X
                     End If
                 End If
@@ -298,14 +298,14 @@ Partial Public Class Table
 
         Next
         For I = 1 To 13
-            Value = 0
+            HowMany = 0
 
             For X = 1 To UBound(CardsBots)
                 If Cards(CardsBots(X)).Value = I And Cards(CardsBots(X)).IntSuit = 5 Then
 
-                    Value += 1
+                    HowMany += 1
 
-                    If Value = 2 Then
+                    If HowMany = 2 Then
                         Return X
                     End If
                 End If
@@ -319,14 +319,14 @@ Partial Public Class Table
     ''' </summary>
     Private Function DiscardMoreFiveSuitCheck(ByVal WhichSuit As Integer) As Boolean
         Dim I As Integer
-        Dim Value As Integer
+        Dim HowMany As Integer
         DiscardMoreFiveSuitCheck = False
-        Value = 0
+        HowMany = 0
 
         For I = 1 To UBound(CardsBots)
             If Cards(CardsBots(I)).IntSuit = WhichSuit Then
-                Value += 1
-                If Value >= 6 Then
+                HowMany += 1
+                If HowMany >= 6 Then
                     Return True
                 End If
             End If

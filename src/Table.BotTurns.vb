@@ -645,16 +645,16 @@ Partial Public Class Table
 
     Public Sub DealDiscard()
 
-        Dim u As Integer = 0
+        Dim TopCard As Integer = 0
 
         'Get The Top card of the deck
-        u = GetSingleCard()
+        TopCard = GetSingleCard()
 
         'Put in DISCARD
 
-        AddCardDiscard(u)
+        AddCardDiscard(TopCard)
 
-        GenInfo("Top card turned over as Discard Card which is " + Cards(u).DisplayName)
+        GenInfo("Top card turned over as Discard Card which is " + Cards(TopCard).DisplayName)
 
         ' Sorted after the first discard is removed from the deck.
         SortDeck()

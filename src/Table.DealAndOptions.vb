@@ -362,42 +362,42 @@ Partial Public Class Table
 
 #Region " Actual Deal "
     Private Sub ActualDeal()
-        Dim NU As Integer
-        ' NU is the number of cards per seat: 10 in rounds 1 to 3 and 12 in rounds 4 to 7. One
-        ' pass gives each seat one card, so 40 or 48 cards leave the pack. A round number outside
-        ' 1 to 7 leaves NU at 0 and deals nothing.
+        Dim CardsPerSeat As Integer
+        ' CardsPerSeat is 10 in rounds 1 to 3 and 12 in rounds 4 to 7. One pass gives each seat one
+        ' card, so 40 or 48 cards leave the pack. A round number outside 1 to 7 leaves CardsPerSeat
+        ' at 0 and deals nothing.
         Select Case My.Settings.RoundNumber
             Case 1, 2, 3
-                NU = 10
+                CardsPerSeat = 10
             Case 4, 5, 6, 7
-                NU = 12
+                CardsPerSeat = 12
         End Select
         ' Only the first Deals entry that is True is used. The first card goes to the seat after
         ' that index, in the fixed order West, North, East, player. With Deals(0) set, West is
         ' dealt first and the player last. If no entry is True, no cards are dealt.
         If Deals(0) = True Then
-            For N = 1 To NU
+            For N = 1 To CardsPerSeat
                 DealCardAll(1) 'west
                 DealCardAll(2) 'north
                 DealCardAll(3) 'east
                 DealCardAll(0) 'player
             Next
         ElseIf Deals(1) = True Then
-            For N = 1 To NU
+            For N = 1 To CardsPerSeat
                 DealCardAll(2) 'north
                 DealCardAll(3) 'east
                 DealCardAll(0) 'player
                 DealCardAll(1) 'west
             Next
         ElseIf Deals(2) = True Then
-            For N = 1 To NU
+            For N = 1 To CardsPerSeat
                 DealCardAll(3) 'east
                 DealCardAll(0) 'player
                 DealCardAll(1) 'west
                 DealCardAll(2) 'north
             Next
         ElseIf Deals(3) = True Then
-            For N = 1 To NU
+            For N = 1 To CardsPerSeat
                 DealCardAll(0) 'player
                 DealCardAll(1) 'west
                 DealCardAll(2) 'north

@@ -318,7 +318,7 @@ Partial Public Class Table
                 GetBotsHand(Who)
                 ' In rounds 1 and 4, a bot already holding three of the discard's value does not
                 ' call.
-                If ThreeSameCheck(Cards(DCard(NCD)).Value) = True Then GoTo Honest
+                If ThreeSameCheck(Cards(DCard(NCD)).Value) = True Then GoTo NoMayI
                 If TwoSameCheck(Cards(DCard(NCD)).Value) = True Then
                     TakeMayI(Who)
                     Exit Sub
@@ -403,7 +403,7 @@ Partial Public Class Table
                     End If
                 End If
         End Select
-Honest:
+NoMayI:
     End Sub
     ''' <summary>
     ''' Spins on Application.DoEvents so that button clicks are still handled. It returns only once

@@ -35,7 +35,7 @@ Partial Public Class Table
         TSRoundNo.Text = " Round Number: "
         LblP.Text = "Your instructions."
         LblBots.Text = " Other players information."
-        Dim PerC, PerP As Byte
+        Dim Player, HandNumber As Byte
         ' This must run before GameWon is cleared below. It zeroes the saved totals and the round
         ' score grid, which covers players 0 to 3 and rounds 1 to 7.
         If GameWon = True Then 'Take points out of level boxes if game won (Zeros them).
@@ -45,9 +45,9 @@ Partial Public Class Table
             My.Settings.TotalScoreN = 0
             My.Settings.TotalScoreE = 0
             My.Settings.Save()
-            For PerC = 0 To 3
-                For PerP = 1 To 7
-                    Points(PerC, PerP) = 0
+            For Player = 0 To 3
+                For HandNumber = 1 To 7
+                    Points(Player, HandNumber) = 0
                 Next
             Next
             With FrmScores
@@ -147,9 +147,9 @@ Partial Public Class Table
         ' Parses as (GameStarted = False) = True, so clicks are ignored until a game has started.
         If GameStarted = False = True Then Exit Sub
         If Turn(0) = False Then Exit Sub
-        Dim ICNUM As Int16 = 0
+        Dim CardClicked As Int16 = 0
         ' Tag carries the card's index into Cards and Cds.
-        ICNUM = sender.Tag
+        CardClicked = sender.Tag
         If ContractMade(0) = False Then
             PMelding = True
             PlayingOff = False
@@ -159,21 +159,21 @@ Partial Public Class Table
         End If
         ' Right-click discards only a card in the player's hand (Position 0) after a card has been
         ' taken this turn. The Exit Sub stops the left-click handling from acting on it too.
-        If Cards(ICNUM).Position = 0 And CardTaken = True = True AndAlso e.Button = Windows.Forms.MouseButtons.Right Then
-            DiscardingP(ICNUM)
+        If Cards(CardClicked).Position = 0 And CardTaken = True = True AndAlso e.Button = Windows.Forms.MouseButtons.Right Then
+            DiscardingP(CardClicked)
             Exit Sub 'Don't want any more done to card when Running click so get out.
         End If
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ' Once the contract is made, a left-click tries to lay the card off. On success,
             ' AnyWinner(0) runs and the click ends there.
-            If Cards(ICNUM).Position = 0 And PlayingOff = True AndAlso CheckLayingOffJoker(ICNUM) = True Then
+            If Cards(CardClicked).Position = 0 And PlayingOff = True AndAlso CheckLayingOffJoker(CardClicked) = True Then
                 AnyWinner(0)
                 Exit Sub
             End If
-            If Cards(ICNUM).Position = 0 And CardTaken = True And PMelding = True Then
-                MeldingJoker(ICNUM)
+            If Cards(CardClicked).Position = 0 And CardTaken = True And PMelding = True Then
+                MeldingJoker(CardClicked)
             End If
-            Cds(ICNUM).Top = 550
+            Cds(CardClicked).Top = 550
         End If
     End Sub
 
@@ -275,12 +275,12 @@ Partial Public Class Table
     'All about bots taking goal from stock and placing in hand at correct place.
     Private Sub TakeDeckCard(ByVal Whichbot As Int32)
         GenInfoBots(Whichbot, "is taking Stock Card.")
-        Dim FindSpace As Int32 = GetSingleCard()
+        Dim StockCard As Int32 = GetSingleCard()
         ' GetSingleCard returns 0 when there is no card to take. In that case nothing is moved or
         ' added.
-        If FindSpace = 0 Then Exit Sub ' if NCD No Cards in Deck.
-        MoveDeckCardTo(Whichbot, FindSpace)
-        AddCardHand(Whichbot, FindSpace)
+        If StockCard = 0 Then Exit Sub ' if NCD No Cards in Deck.
+        MoveDeckCardTo(Whichbot, StockCard)
+        AddCardHand(Whichbot, StockCard)
         SortDeck()
     End Sub
     'All about bots taking from discard and placing in hand correctly.
