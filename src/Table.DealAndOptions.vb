@@ -496,11 +496,11 @@ Partial Public Class Table
     'Mono runs the shortcut keys of drop-down items only, so F1 of the top-level Help item is
     'passed to it here.
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
-        If keyData = OptionsToolStripMenuItem.ShortcutKeys Then OptionsToolStripMenuItem.PerformClick() : Return True
+        If keyData = HelpToolStripMenuItem.ShortcutKeys Then HelpToolStripMenuItem.PerformClick() : Return True
         Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
-    Private Sub OptionsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptionsToolStripMenuItem.Click
+    Private Sub HelpToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpToolStripMenuItem.Click
         Help1.Show()
         Help1.BringToFront()
     End Sub

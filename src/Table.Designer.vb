@@ -16,11 +16,11 @@ Partial Class Table
         Me.NewToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.LoadToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.OptionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.HelpToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.GameStatisticsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ViewGamesWonStatisticsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AboutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.OptionsToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.OptionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EnterYourNamePleaseToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EnterWestNamePleaseToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EnterNorthNamePleaseToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -130,7 +130,7 @@ Partial Class Table
         'MenuStrip1
         '
         Me.MenuStrip1.BackColor = System.Drawing.Color.LightSkyBlue
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GameToolStripMenuItem, Me.OptionsToolStripMenuItem, Me.GameStatisticsToolStripMenuItem, Me.AboutToolStripMenuItem, Me.OptionsToolStripMenuItem1, Me.ToolStripMenuItem1})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GameToolStripMenuItem, Me.HelpToolStripMenuItem, Me.GameStatisticsToolStripMenuItem, Me.AboutToolStripMenuItem, Me.OptionsToolStripMenuItem, Me.ToolStripMenuItem1})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(784, 24)
@@ -164,12 +164,12 @@ Partial Class Table
         Me.ExitToolStripMenuItem.Size = New System.Drawing.Size(133, 22)
         Me.ExitToolStripMenuItem.Text = "Exit"
         '
-        'OptionsToolStripMenuItem
+        'HelpToolStripMenuItem
         '
-        Me.OptionsToolStripMenuItem.Name = "OptionsToolStripMenuItem"
-        Me.OptionsToolStripMenuItem.ShortcutKeys = System.Windows.Forms.Keys.F1
-        Me.OptionsToolStripMenuItem.Size = New System.Drawing.Size(67, 20)
-        Me.OptionsToolStripMenuItem.Text = "Help - F1"
+        Me.HelpToolStripMenuItem.Name = "HelpToolStripMenuItem"
+        Me.HelpToolStripMenuItem.ShortcutKeys = System.Windows.Forms.Keys.F1
+        Me.HelpToolStripMenuItem.Size = New System.Drawing.Size(67, 20)
+        Me.HelpToolStripMenuItem.Text = "Help - F1"
         '
         'GameStatisticsToolStripMenuItem
         '
@@ -190,12 +190,12 @@ Partial Class Table
         Me.AboutToolStripMenuItem.Size = New System.Drawing.Size(52, 20)
         Me.AboutToolStripMenuItem.Text = "About"
         '
-        'OptionsToolStripMenuItem1
+        'OptionsToolStripMenuItem
         '
-        Me.OptionsToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.EnterYourNamePleaseToolStripMenuItem, Me.EnterWestNamePleaseToolStripMenuItem, Me.EnterNorthNamePleaseToolStripMenuItem, Me.EnterEastNamePleaseToolStripMenuItem, Me.SpeedToolStripMenuItem})
-        Me.OptionsToolStripMenuItem1.Name = "OptionsToolStripMenuItem1"
-        Me.OptionsToolStripMenuItem1.Size = New System.Drawing.Size(61, 20)
-        Me.OptionsToolStripMenuItem1.Text = "Options"
+        Me.OptionsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.EnterYourNamePleaseToolStripMenuItem, Me.EnterWestNamePleaseToolStripMenuItem, Me.EnterNorthNamePleaseToolStripMenuItem, Me.EnterEastNamePleaseToolStripMenuItem, Me.SpeedToolStripMenuItem})
+        Me.OptionsToolStripMenuItem.Name = "OptionsToolStripMenuItem"
+        Me.OptionsToolStripMenuItem.Size = New System.Drawing.Size(61, 20)
+        Me.OptionsToolStripMenuItem.Text = "Options"
         '
         'EnterYourNamePleaseToolStripMenuItem
         '
