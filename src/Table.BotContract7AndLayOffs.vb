@@ -574,7 +574,6 @@ Partial Public Class Table
 #Region "Discard What Set"
     Private Function DiscardWhatSet() As Integer
         Dim x As Integer
-        Dim X1 As Integer = 0
         ' Exit Function returns the Integer default 0 when the hand or game is already won.
         If HandWon = True Or GameWon = True Then Exit Function
         SortHandSame()
@@ -593,7 +592,7 @@ Partial Public Class Table
                 If Cards(CardsBots(x)).inSet = True And Cards(CardsBots(x)).InRun = False Then Return (x)
             End If
         Next
-        Return (X1)
+        Return 0
     End Function
 #End Region
 #Region "Check for Run of Three"
@@ -677,8 +676,7 @@ Partial Public Class Table
         Dim ThisRun As Integer
         Dim NextCard As Integer
         InvisibleSortHand()
-        ' CInt(Nothing) is 0, so Run = 0 still means no start card yet.
-        Run = CInt(Nothing)
+        Run = 0
         ThisRun = 0
         Do Until ThisCard = UBound(CardsBots) + 1
             TheSuit = Cards(CardsBots(ThisCard)).IntSuit
@@ -720,7 +718,7 @@ Partial Public Class Table
                     SCard(Who, 3) = 0
                     TCard(Who, 3) = 0
                     LCard(Who, 3) = 0
-                    Run = CInt(Nothing)
+                    Run = 0
                     ThisRun = 0
                     ThisCard = ThisCard + 1
                 End If

@@ -317,7 +317,7 @@ Partial Public Class Table
         For Ctr = 1 To 107
             If Cards(Ctr).Position = 1 Then
                 Cds(Ctr).Image = Cards(Ctr).Img
-                Cds(Ctr).Location = New Point(CInt(wm), CInt(ystart))
+                Cds(Ctr).Location = New Point(wm, ystart)
                 Cds(Ctr).BringToFront()
                 ' The Short suffix keeps the sum a Short under Option Strict.
                 wm += 15s
@@ -326,7 +326,7 @@ Partial Public Class Table
         For Ctr = 1 To 107
             If Cards(Ctr).Position = 2 Then
                 Cds(Ctr).Image = Cards(Ctr).Img
-                Cds(Ctr).Location = New Point(CInt(nm), CInt(ystart))
+                Cds(Ctr).Location = New Point(nm, ystart)
                 Cds(Ctr).BringToFront()
                 nm += 15s
             End If
@@ -334,7 +334,7 @@ Partial Public Class Table
         For Ctr = 1 To 107
             If Cards(Ctr).Position = 3 Then
                 Cds(Ctr).Image = Cards(Ctr).Img
-                Cds(Ctr).Location = New Point(CInt(em), CInt(ystart))
+                Cds(Ctr).Location = New Point(em, ystart)
                 Cds(Ctr).BringToFront()
                 em += 15s
             End If

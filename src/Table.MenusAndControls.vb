@@ -7,10 +7,8 @@ Partial Public Class Table
 #Region "Playing Stats"
 
     Private Sub PrintStats()
-        Dim TotalNumGamesP&, TotalPlayed%
-        TotalNumGamesP = My.Settings.NGWP + My.Settings.NGWW + My.Settings.NGWN + My.Settings.NGWE
-        ' CInt throws OverflowException if the summed Long is outside the Integer range.
-        TotalPlayed = CInt(TotalNumGamesP)
+        Dim TotalPlayed%
+        TotalPlayed = My.Settings.NGWP + My.Settings.NGWW + My.Settings.NGWN + My.Settings.NGWE
         LblNumPlayed.Text = CStr(TotalPlayed)
 
         LblGamesP.Text = ("Games Won " & My.Settings.Sname)
@@ -212,7 +210,6 @@ Partial Public Class Table
     ''' Checks selected cards if they are valid(make a Run Meld or not)
     ''' </summary>
     Public Function CheckValidityRun() As Boolean
-        Dim ValidR As Boolean = False
         Dim NumSel As Integer = 0
         Dim counterSel As Int16
         For counterSel = 1 To 107
@@ -299,13 +296,12 @@ Partial Public Class Table
             End If
         End If
 
-        Return ValidR
+        Return False
     End Function
     ''' <summary>
     ''' Checks selected cards if they are valid (make a Set Meld or not)
     ''' </summary>
     Public Function CheckValiditySet() As Boolean
-        Dim ValidS As Boolean = False
         Dim NumSel As Integer = 0
         Dim counterSel As Int16
         For counterSel = 1 To 107
@@ -354,7 +350,7 @@ Partial Public Class Table
             End If
         End If
 
-        Return ValidS
+        Return False
     End Function
 
     ''' <summary>
