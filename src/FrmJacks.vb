@@ -36,7 +36,6 @@ Public Class FrmJacks
     Private Sub CmdJoker_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdJoker.Click
         JokerValue = 0
         JokerSuit = 11
-        JokerValue = 0
         ' Radio buttons in one group box exclude each other, so at most one of these matches. Ace
         ' gives 1 and King gives 13.
         If RBVAce.Checked Then JokerValue = 1

@@ -1,10 +1,6 @@
 Partial Public Class Table
     Inherits Form
 
-#Region "Variables for Bot melding"
-
-#End Region
-
 #Region "The Contract Bots"
     'I have just attempted to rewrite melding code to make it cleaner and faster. It will reduce the run time of each bot but their may be some mistakes...
     Private Sub MakeContract7Bots(ByVal Who As Integer)

@@ -1,9 +1,6 @@
 Partial Public Class Table
     Inherits Form
 
-#Region "Variables"
-#End Region
-
     ''' <summary>
     ''' Returns True only when all four cards of run WhichRun are in CardsBots and form a
     ''' single-suit sequence. Marks the matched cards InRun as a side effect, even when the result

@@ -1,9 +1,6 @@
 Partial Public Class Table
     Inherits System.Windows.Forms.Form
 
-#Region "Fields"
-#End Region
-
 #Region "Make Contracts"
     ''' <summary>
     ''' Round five for a bot (two sets and a run). Layouts are tried in a fixed order, from no

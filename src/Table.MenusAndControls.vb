@@ -1,9 +1,6 @@
 Partial Public Class Table
     Inherits System.Windows.Forms.Form
 
-#Region "Variables"
-#End Region
-
 #Region "Playing Stats"
 
     Private Sub PrintStats()
@@ -235,12 +232,6 @@ Partial Public Class Table
             For counterSel = 1 To 107
                 If Cards(counterSel).Position = 0 AndAlso Cds(counterSel).Top = 550 AndAlso counterSel <> FirstPcard Then
                     SecondPcard = counterSel
-                    Exit For
-                End If
-            Next
-            For counterSel = 1 To 107
-                If Cards(counterSel).Position = 0 AndAlso Cds(counterSel).Top = 550 AndAlso counterSel <> FirstPcard And counterSel <> SecondPcard Then
-                    ThirdPcard = counterSel
                     Exit For
                 End If
             Next

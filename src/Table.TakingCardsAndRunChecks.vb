@@ -108,7 +108,6 @@ Partial Public Class Table
             ' counts as held by any player.
             Cards(a).Position = 8
             Cards(a).InRun = False
-            Cards(a).InRun = False
             Cards(a).inSet = False
             Cds(a).Enabled = True
             Cards(a).NoDiscard = False
